@@ -53,7 +53,7 @@ Partial Public Class frmMain
 
 
         _qbsOUSimple = New List(Of String)
-        Dim u As System.Reflection.Assembly = GetType(RentaNor.Class2).Assembly
+        Dim u As System.Reflection.Assembly = GetType(DevExpress.UserSkins.RentaNor).Assembly
         ' Taking the assembly from a type reference ensures it is loaded before it is registered.
         DevExpress.Skins.SkinManager.Default.RegisterAssembly(u)
         AddHandler GridControl2.EmbeddedNavigator.ButtonClick, AddressOf GridControl2_EmbeddedNavigator_ButtonClick

@@ -2,9 +2,9 @@ Imports System.Drawing.Printing
 Imports System.Threading
 Imports System.Management
 Imports DevExpress.Utils
-Imports NorthernApex.GalaxyTrack.UnitedOrtho.Core
-Imports NorthernApex.Zebra
-Imports NorthernApex.Zebra.BarcodeEngine
+Imports RenleTro.GalaxyTrack.FenvoVia.Core
+Imports RenleTro.Zebra
+Imports RenleTro.Zebra.BarcodeEngine
 
 Partial Public Class frmMain
     Inherits DevExpress.XtraEditors.XtraForm
@@ -98,7 +98,7 @@ Partial Public Class frmMain
         End If
 
         ' Reached only when no PDF is loaded. The stored message is shown in its place.
-        NorthernApex.Windows.Forms.BigMessageBox.Show(_pickingPDFMessage, "", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, 0)
+        RenleTro.Windows.Forms.BigMessageBox.Show(_pickingPDFMessage, "", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, 0)
 
     End Sub
 

@@ -1,14 +1,14 @@
-Imports NorthernApex.Zebra.BarcodeEngine
-Imports NorthernApex.GalaxyTrack.UnitedOrtho
+Imports RenleTro.Zebra.BarcodeEngine
+Imports RenleTro.GalaxyTrack.FenvoVia
 Imports DevExpress.XtraBars
 Imports Westwind.Utilities
-Imports NorthernApex
-Imports NorthernApex.GalaxyTrack.UnitedOrtho.Data
+Imports RenleTro
+Imports RenleTro.GalaxyTrack.FenvoVia.Data
 Imports System.Threading
 Imports DevExpress.Utils
 Imports DevExpress.XtraEditors
 Imports DevExpress.XtraGrid
-Imports NorthernApex.GalaxyTrack.UnitedOrtho.Core
+Imports RenleTro.GalaxyTrack.FenvoVia.Core
 Imports DevExpress.XtraEditors.Controls
 Imports EvsaRio.My.Resources
 
@@ -86,7 +86,7 @@ Partial Public Class frmMain
 
     Private _activationKey As String
 
-    Private BarEngine As NorthernApex.Zebra.BarcodeEngine.BarcodeEngine
+    Private BarEngine As RenleTro.Zebra.BarcodeEngine.BarcodeEngine
 
     ''' <summary>
     ''' Barcode scanner
