@@ -44,13 +44,13 @@ Public Class AppConfig
     Protected Overrides Function OnCreateDefaultProvider(ByVal sectionName As String, ByVal configData As Object) As IConfigurationProvider
         ' The settings file is written into this folder, so the folder must exist before the
         ' provider is returned.
-        If IO.Directory.Exists(LocalApplicationDataFolder) = False Then
-            IO.Directory.CreateDirectory(LocalApplicationDataFolder)
+        If IO.Directory.Exists(GetApplicationDataRoot()) = False Then
+            IO.Directory.CreateDirectory(GetApplicationDataRoot())
         End If
         ' One file per user under local application data, holding the requested section.
         Dim clickOnceConfig As New ConfigurationFileConfigurationProvider(Of AppConfig) With {
             .ConfigurationSection = sectionName,
-            .ConfigurationFile = IO.Path.Combine(LocalApplicationDataFolder, "GalaxyTrack.FenvoVia.Pick.xml"),
+            .ConfigurationFile = IO.Path.Combine(GetApplicationDataRoot(), "GalaxyTrack.FenvoVia.Pick.xml"),
             .EncryptionKey = "ENCRYPTION_KEY_PLACEHOLDER",
             .PropertiesToEncrypt = ""
         }

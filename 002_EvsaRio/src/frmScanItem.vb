@@ -18,6 +18,26 @@ Public Class frmScanItem
   Public Property SlotLocation As String
 
   ''' <summary>
+  ''' Asks for the slot that qtyScanned units of the item are picked from. OK stays off until a
+  ''' scanned slot holds enough of the item.
+  ''' </summary>
+  Public Sub New(engine As BarcodeEngine, core As CoreClientControl, itemId As String, description As String, qtyScanned As Integer, qtyToScan As Integer)
+    InitializeComponent()
+    zebraDevice = engine
+    zebraScanner = engine.ConnectedScanners.FirstOrDefault()
+    coreControl = core
+    Me.itemID = itemId
+    ItemDescription = description
+    Me.QtyScanned = qtyScanned
+    Me.qtyToScan = qtyToScan
+    lblItemID.Text = itemId
+    lblQtyScanned.Text = CStr(qtyScanned)
+    lblSlotLocation.Text = String.Empty
+    OK_Button.Enabled = False
+    RegisterEventHandlers()
+  End Sub
+
+  ''' <summary>
   ''' Handlers are removed on closing so the engine stops calling into this form.
   ''' </summary>
   Protected Overrides Sub OnFormClosing(ByVal e As FormClosingEventArgs)
