@@ -156,6 +156,24 @@ Namespace My.Resources
         End Property
 
         '''<summary>
+        '''  Looks up a localized string similar to yyyyMMddHHmmss.
+        '''</summary>
+        Friend ReadOnly Property ConfigFileBackupDateFormat() As String
+            Get
+                Return ResourceManager.GetString("ConfigFileBackupDateFormat", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string similar to GalaxyTrack.FenvoVia.Pick.bad.
+        '''</summary>
+        Friend ReadOnly Property ConfigFileBackupFileName() As String
+            Get
+                Return ResourceManager.GetString("ConfigFileBackupFileName", resourceCulture)
+            End Get
+        End Property
+
+        '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
         Friend ReadOnly Property CustomOrder_128x128() As System.Drawing.Bitmap
@@ -302,6 +320,15 @@ Namespace My.Resources
             Get
                 Dim obj As Object = ResourceManager.GetObject("System", resourceCulture)
                 Return CType(obj, System.Drawing.Bitmap)
+            End Get
+        End Property
+
+        '''<summary>
+        '''  Looks up a localized string similar to Unable to read the user settings; they were moved aside and the defaults are used.
+        '''</summary>
+        Friend ReadOnly Property UnableReadUserSettings() As String
+            Get
+                Return ResourceManager.GetString("UnableReadUserSettings", resourceCulture)
             End Get
         End Property
 
