@@ -5,6 +5,7 @@ Public Class AppConfig
 
     Friend Const CLIENT_NAME As String = "GalaxyTrack.FenvoVia.Pick"
     Const default_VerboseLoggingEnabled As Boolean = False
+    Const default_AppSuspended As Boolean = False
     Const default_BarcodeComPort As String = "COM3"
     Const default_CoreEndPointName As String = "netTcp_Core"
 
@@ -21,7 +22,12 @@ Public Class AppConfig
     Public Property WorkInstructionsPath As String
 
     ''' <summary>
-    ''' Resets all four settings to their built-in defaults; a new setting needs its default added
+    ''' True stops picks and order selection at this station.
+    ''' </summary>
+    Public Property AppSuspended As Boolean
+
+    ''' <summary>
+    ''' Resets all five settings to their built-in defaults; a new setting needs its default added
     ''' here too.
     ''' </summary>
     Public Sub SetDefaults()
@@ -29,6 +35,7 @@ Public Class AppConfig
         CoreEndPointName = default_CoreEndPointName
         WorkInstructionsPath = default_WorkInstructionsPath
         VerboseLoggingEnabled = default_VerboseLoggingEnabled
+        AppSuspended = default_AppSuspended
     End Sub
 
     Public Sub New()

@@ -30,7 +30,7 @@ Partial Public Class frmMain
 
         _items = New List(Of GalaxyShipmentItem)
 
-        ReloadRecentOrders()
+        RefreshOrderList()
         BarcodeEngineInit()
 
         Dim r As New Random
@@ -47,8 +47,8 @@ Partial Public Class frmMain
 
         AppLogger.Add(New FileLogger(LogLevel.Error))
         ' Handlers are attached before Start so that status changes raised by Start are received.
-        AddHandler uoCoreLink.AuthenticationChanged, AddressOf uoCoreLink_AuthenticationChanged
-        AddHandler uoCoreLink.ConnectionStatusChanged, AddressOf uoCoreLink_ConnectionStatusChanged
+        AddHandler uoCoreLink.AuthenticationChanged, AddressOf AuthenticationChanged
+        AddHandler uoCoreLink.ConnectionStatusChanged, AddressOf ConnectionStatusChanged
         uoCoreLink.Start()
 
 
@@ -56,7 +56,7 @@ Partial Public Class frmMain
         Dim u As System.Reflection.Assembly = GetType(DevExpress.UserSkins.RentaNor).Assembly
         ' Taking the assembly from a type reference ensures it is loaded before it is registered.
         DevExpress.Skins.SkinManager.Default.RegisterAssembly(u)
-        AddHandler GridControl2.EmbeddedNavigator.ButtonClick, AddressOf GridControl2_EmbeddedNavigator_ButtonClick
+        AddHandler GridControl2.EmbeddedNavigator.ButtonClick, AddressOf btnNavigator_ButtonClick
 
     End Sub
 
@@ -76,7 +76,8 @@ Partial Public Class frmMain
     ''' already active stays blocked until the next activation message.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef msg As System.Windows.Forms.Message)
-        If msg.Msg = 28 Then
+        ' Mono under Xvfb sends no WM_ACTIVATEAPP (28); WM_SHOWWINDOW (24) carries the same 0 or 1.
+        If msg.Msg = 28 OrElse msg.Msg = 24 Then
             ' A WParam of 0 clears the gate and 1 sets it. Any other value leaves it unchanged.
             If msg.WParam.ToInt64() = 0 Then 'cursor away
                 If Not _barEngine Is Nothing AndAlso Not _currentScanner Is Nothing Then
@@ -114,10 +115,10 @@ Partial Public Class frmMain
 
                 For Each s In scanners
                     _currentScanner = s
-                    _currentScanner_ScannerConnected()
+                    UpdateBarcodeStatus()
                 Next
 
-                ReloadRecentOrders()
+                RefreshOrderList()
             End If
         Catch ex As Exception
             AppLogger.LogMsg(LogLevel.Error, "{0}: {1}: {2}", Me.Name, "Unable to start barcode engine", ex.ToString)
@@ -182,12 +183,12 @@ Partial Public Class frmMain
             ' Any disconnect clears _currentScanner, whichever scanner sent it.
             If isConnected = True Then
                 _currentScanner = sender
-                _currentScanner_ScannerConnected()
+                UpdateBarcodeStatus()
             Else
                 _currentScanner = Nothing
             End If
 
-            ReloadRecentOrders()
+            RefreshOrderList()
             AppLogger.LogMsg(LogLevel.Information, "Scanner {0} ({1}-{2}) is {3}", sender.ScannerId, sender.ModelNumber, sender.SerialNumber, IIf(isConnected, "Connected", "Disconnected"))
         End If
     End Sub
@@ -206,7 +207,7 @@ Partial Public Class frmMain
     Private Sub _BarcodeEngine_BarcodeReceived(ByVal ScanData As BarcodeScanData)
         If _keyboardAllowScan = True Then
             Dim scanResult As String = ScanData.BarcodeData().Trim()
-            ReplyRecieveOrder(scanResult)
+            ProcessScanDataString(scanResult)
         End If
     End Sub
 

@@ -22,13 +22,13 @@ Partial Public Class frmMain
     Private Sub ProcessScanDataString(ByVal scanData As String)
         If ProtectedStrings.IsBlocked(56) Then Exit Sub
         Try
-            Select Case Me.CurrentState
+            Select Case Me.m_CurrentState
                 ' Clearing ItemPromptList after the click means the same barcode scanned again
                 ' does not click the button a second time.
                 Case RunState.BarcodePair
-                    If scanData = Me.ItemPromptList Then
+                    If scanData = Me._tempCustPONumber Then
                         Me.SimpleButton1.PerformClick()
-                        Me.ItemPromptList = Nothing
+                        Me._tempCustPONumber = Nothing
                     End If
                 Case RunState.ScanCartToStart
                     ' Only scans that match the cart pattern are handled in this state; any other
@@ -36,51 +36,46 @@ Partial Public Class frmMain
                     If Regex.IsMatch(scanData, ProtectedStrings.GetString(2754)) Then
                         AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(12432) & scanData & ProtectedStrings.GetString(12448))
                         Dim cartResponse As CartResponse = Nothing
-                        If Me.m_Core.LookupCartbyCartId(scanData, cartResponse) Then
+                        If Me.uoCoreLink.LookupCartbyCartId(scanData, cartResponse) Then
                             ' The cart is already on this shipment, so nothing is assigned and the
                             ' station moves straight to picking.
-                            If m_Shipment.CartList.Contains(cartResponse.Cart) Then
+                            If CurrentOrder.CartList.Contains(cartResponse.Cart) Then
                                 AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(12432) & scanData & ProtectedStrings.GetString(12476))
-                                Me.lblPickOrder_Carts.Text = m_Shipment.GetCartString()
+                                Me.lblPickOrder_Carts.Text = CurrentOrder.GetCartString()
                                 ' Here PickOrder_CartList takes the cart string of the whole
                                 ' shipment, while the assignment paths below set it to the scanned
                                 ' id alone. AddItemsToCart later receives this value.
-                                Me.PickOrder_CartList = m_Shipment.GetCartString()
+                                Me.PickOrder_CartList = CurrentOrder.GetCartString()
                                 ChangeState(RunState.ScanPickList)
-                                ' This runs after ChangeState, so the station is already in
-                                ' ScanPickList when earlier picks are moved.
-                                If DedicatedCartMode Then MovePreviouslyPickedToCart()
                             Else
                                 ' A ShipKey of 0 means the cart is on no shipment and can be
                                 ' assigned without approval. Any other value needs a manager
                                 ' override first.
                                 If cartResponse.Cart.ShipKey = 0 Then
-                                    If AssignCarttoShipment(cartResponse) Then
-                                        Me.lblPickOrder_Carts.Text = m_Shipment.GetCartString()
+                                    If ProcessOrder(cartResponse) Then
+                                        Me.lblPickOrder_Carts.Text = CurrentOrder.GetCartString()
                                         Me.PickOrder_CartList = scanData
                                         ChangeState(RunState.ScanPickList)
-                                        If DedicatedCartMode Then MovePreviouslyPickedToCart()
                                     Else
                                         BigMessageBox.Show(ProtectedStrings.GetString(12556), ProtectedStrings.GetString(12640), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                                     End If
                                 Else
                                     AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(12716), cartResponse.Cart.CartId)
-                                    Audible_Notification_Bad_Read()
+                                    DisableScanner()
                                     Dim result As DialogResult = BigMessageBox.Show(String.Format(ProtectedStrings.GetString(12840), cartResponse.Cart.CartId), ProtectedStrings.GetString(12976), Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                                     If result = Windows.Forms.DialogResult.Yes Then
                                         AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(13018), cartResponse.Cart.CartId)
                                         ' The assignment only runs when the override form reports
-                                        ' mgrApproved. Even after approval, AssignCarttoShipment
+                                        ' mgrApproved. Even after approval, ProcessOrder
                                         ' can still fail and show the same error as the direct
                                         ' path.
-                                        Using frmAuth2 As New frmMgrOverride(Me.SecurePwd, 1)
+                                        Using frmAuth2 As New frmMgrOverride(Me.userList, 1)
                                             frmAuth2.ShowDialog()
                                             If frmAuth2.mgrApproved Then
-                                                If AssignCarttoShipment(cartResponse) Then
-                                                    Me.lblPickOrder_Carts.Text = m_Shipment.GetCartString()
+                                                If ProcessOrder(cartResponse) Then
+                                                    Me.lblPickOrder_Carts.Text = CurrentOrder.GetCartString()
                                                     Me.PickOrder_CartList = scanData
                                                     ChangeState(RunState.ScanPickList)
-                                                    If DedicatedCartMode Then MovePreviouslyPickedToCart()
                                                 Else
                                                     BigMessageBox.Show(ProtectedStrings.GetString(12556), ProtectedStrings.GetString(12640), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                                                 End If
@@ -91,7 +86,7 @@ Partial Public Class frmMain
                                     End If
                                     ' This runs whether the prompt was answered Yes or No, but
                                     ' only for a cart that belongs to another shipment.
-                                    ResetScanInput()
+                                    EnableScanner()
                                 End If
                             End If
                         Else
@@ -107,33 +102,32 @@ Partial Public Class frmMain
                     If Regex.IsMatch(scanData, ProtectedStrings.GetString(2754)) Then
                         AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(12432) & scanData & ProtectedStrings.GetString(12448))
                         Dim cartResponse As CartResponse = Nothing
-                        If Me.m_Core.LookupCartbyCartId(scanData, cartResponse) Then
+                        If Me.uoCoreLink.LookupCartbyCartId(scanData, cartResponse) Then
                             ' Removal needs a Yes answer. On a No answer nothing changes and no
                             ' input reset is done.
-                            If m_Shipment.CartList.Contains(cartResponse.Cart) Then
+                            If CurrentOrder.CartList.Contains(cartResponse.Cart) Then
                                 Dim result As DialogResult = BigMessageBox.Show(String.Format(ProtectedStrings.GetString(13398), cartResponse.Cart.CartId), ProtectedStrings.GetString(13446), Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                                     If result = Windows.Forms.DialogResult.Yes Then
                                         Dim removeResponse As CoreResponse = Nothing
-                                        If Not Me.m_Core.RemoveCartFromShipment(cartResponse.Cart.CartId, removeResponse) Then
+                                        If Not Me.uoCoreLink.RemoveCartFromShipment(cartResponse.Cart.CartId, removeResponse) Then
                                             BigMessageBox.Show(ProtectedStrings.GetString(13484), ProtectedStrings.GetString(13564), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                                         Else
-                                            LogUserActivity(New UserActivity(UserActivity.ActivityType.UserRemoveCartFromShipment, LoggedOnUser.UserID, m_Shipment.SalesOrder.Formatted_SalesOrderNo, m_Shipment.SalesOrder.CustID, cartResponse.Cart.CartId))
+                                            LogActivityDetail(New UserActivity(UserActivity.ActivityType.UserRemoveCartFromShipment, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID, cartResponse.Cart.CartId))
                                             ' The local list is changed only after
                                             ' RemoveCartFromShipment succeeds, so the label never
                                             ' drops a cart that the core still holds.
-                                            m_Shipment.CartList.Remove(cartResponse.Cart)
-                                            Me.lblPickOrder_Carts.Text = m_Shipment.GetCartString()
+                                            CurrentOrder.CartList.Remove(cartResponse.Cart)
+                                            Me.lblPickOrder_Carts.Text = CurrentOrder.GetCartString()
                                             AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(12432) & scanData & ProtectedStrings.GetString(13584))
                                             Me.PickOrder_CartList = scanData
                                         End If
 
                                     End If
                             Else
-                                ' Unlike ScanCartToStart, adding a cart here does not change state
-                                ' or call MovePreviouslyPickedToCart.
+                                ' Unlike ScanCartToStart, adding a cart here does not change state.
                                 If cartResponse.Cart.ShipKey = 0 Then
-                                    If AssignCarttoShipment(cartResponse) Then
-                                        Me.lblPickOrder_Carts.Text = m_Shipment.GetCartString()
+                                    If ProcessOrder(cartResponse) Then
+                                        Me.lblPickOrder_Carts.Text = CurrentOrder.GetCartString()
                                         Me.PickOrder_CartList = scanData
                                         AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(12432) & scanData & ProtectedStrings.GetString(13630))
                                     Else
@@ -141,16 +135,16 @@ Partial Public Class frmMain
                                     End If
                                 Else
                                     AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(13690) & scanData & ProtectedStrings.GetString(13722))
-                                    Audible_Notification_Bad_Read()
+                                    DisableScanner()
                                     Dim result As DialogResult = BigMessageBox.Show(String.Format(ProtectedStrings.GetString(12840), cartResponse.Cart.CartId), ProtectedStrings.GetString(12976), _
                                                                                          Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                                         If result = Windows.Forms.DialogResult.Yes Then
                                             AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(13760) & scanData)
-                                            Using frmAuth2 As New frmMgrOverride(Me.SecurePwd, 1)
+                                            Using frmAuth2 As New frmMgrOverride(Me.userList, 1)
                                                 frmAuth2.ShowDialog()
                                                 If frmAuth2.mgrApproved Then
-                                                    If AssignCarttoShipment(cartResponse) Then
-                                                        Me.lblPickOrder_Carts.Text = m_Shipment.GetCartString()
+                                                    If ProcessOrder(cartResponse) Then
+                                                        Me.lblPickOrder_Carts.Text = CurrentOrder.GetCartString()
                                                         Me.PickOrder_CartList = scanData
                                                         AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(12432) & scanData & ProtectedStrings.GetString(13830))
                                                     Else
@@ -161,7 +155,7 @@ Partial Public Class frmMain
                                                 End If
                                             End Using
                                         End If
-                                        ResetScanInput()
+                                        EnableScanner()
                                     End If
                                 End If
                         Else
@@ -171,10 +165,10 @@ Partial Public Class frmMain
                     ElseIf Not Regex.IsMatch(scanData, ProtectedStrings.GetString(2938)) Then
                         ' When no user is logged on, an empty name is passed on, so the log text
                         ' and AddItemsToCart never get Nothing from this value.
-                        Dim userName As String = If(Me.LoggedOnUser?.UserName, String.Empty)
+                        Dim userName As String = If(Me.ThisUser?.UserName, String.Empty)
                         Dim itemResponse As ItemResponse = Nothing
-                        If Me.m_Core.LookupItemByUPC(scanData, itemResponse) Then
-                            Dim shipmentItems As List(Of GalaxyShipmentItem) = GetShipmentItemsForItem(itemResponse.ItemId)
+                        If Me.uoCoreLink.LookupItemByUPC(scanData, itemResponse) Then
+                            Dim shipmentItems As List(Of GalaxyShipmentItem) = GetCurrentItemList_ByItemId(itemResponse.ItemId)
                             ' The UPC is kept so the duplicate path further down can replay the
                             ' same scan.
                             Me.ItemLastScanWasUPC = scanData
@@ -191,9 +185,9 @@ Partial Public Class frmMain
                             ' Nothing and an empty list are both treated as an item that is not on
                             ' the order.
                             If shipmentItems Is Nothing OrElse shipmentItems.Count = 0 Then
-                                Audible_Notification_Bad_Read()
-                                LogUserActivity(New UserActivity(UserActivity.ActivityType.ItemScanNotOnSalesOrder, LoggedOnUser.UserID, m_Shipment.SalesOrder.Formatted_SalesOrderNo, m_Shipment.SalesOrder.CustID, itemResponse.ToString))
-                                ShowScanError(String.Format(ProtectedStrings.GetString(13934), scanData, itemResponse.ItemId, itemResponse.ShortDesc), ProtectedStrings.GetString(14032), False)
+                                DisableScanner()
+                                LogActivityDetail(New UserActivity(UserActivity.ActivityType.ItemScanNotOnSalesOrder, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID, itemResponse.ToString))
+                                ShowCAutoYesMessageBox(String.Format(ProtectedStrings.GetString(13934), scanData, itemResponse.ItemId, itemResponse.ShortDesc), ProtectedStrings.GetString(14032), False)
                             Else
                             Dim pickItem As GalaxyShipmentItem = Nothing
                             'This is the CorePickItem item to send...lets find the item, and it's order
@@ -216,11 +210,11 @@ Partial Public Class frmMain
                             ' is picked. The message differs for packs (factor above 1) and single
                             ' units.
                             If pickItem Is Nothing Then
-                                Audible_Notification_Bad_Read()
+                                DisableScanner()
                                 If conversionFactor > 1 Then
-                                    ShowScanError(String.Format(ProtectedStrings.GetString(14066), itemId, conversionFactor), ProtectedStrings.GetString(14176), False)
+                                    ShowCAutoYesMessageBox(String.Format(ProtectedStrings.GetString(14066), itemId, conversionFactor), ProtectedStrings.GetString(14176), False)
                                 Else
-                                    ShowScanError(String.Format(ProtectedStrings.GetString(14246), itemId), ProtectedStrings.GetString(14316), False)
+                                    ShowCAutoYesMessageBox(String.Format(ProtectedStrings.GetString(14246), itemId), ProtectedStrings.GetString(14316), False)
                                 End If
                             Else
                                 ' The scan's units are spread over the lines in order, and lines
@@ -236,7 +230,6 @@ Partial Public Class frmMain
                                             Dim prevSlotLocation As String
                                             Dim prevQtyPicked As String
                                             Dim retryScan As Boolean
-                                            Me.ClearScanFieldsOfText()
                                             ' The slot dialog repeats while an add fails with a
                                             ' handled error. Cancelling it leaves retryScan False
                                             ' and the line unchanged.
@@ -245,7 +238,7 @@ Partial Public Class frmMain
                                                 ' CInt rounds the Double values to the nearest
                                                 ' integer, with halves going to the even number, so
                                                 ' a factor of 2.5 reaches the dialog as 2.
-                                                Using frmScan As New frmScanItem(Me.ScanSecurePwd, Me.m_Core, shipItem.ItemID, Nothing, CInt(conversionFactor), CInt(shipItem.QtyToPick))
+                                                Using frmScan As New frmScanItem(Me._barEngine, Me.uoCoreLink, shipItem.ItemID, Nothing, CInt(conversionFactor), CInt(shipItem.QtyToPick))
                                                     If frmScan.ShowDialog = Windows.Forms.DialogResult.OK Then
                                                         ' The slot and quantity held before this scan are
                                                         ' saved so that a failed add can put them back.
@@ -254,16 +247,16 @@ Partial Public Class frmMain
                                                         shipItem.PickedFromSlotLocation = frmScan.SlotLocation
                                                         If shipItem.QtyToPick >= conversionFactor Then
                                                             shipItem.QtyPicked += conversionFactor
-                                                            RefreshPickCounts()
+                                                            Me.gvwPickingOrder.RefreshData()
                                                             AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(14370) & shipItem.QtyToPick.ToString & ProtectedStrings.GetString(14422) & shipItem.ItemID.ToString & ProtectedStrings.GetString(14446) & shipItem.PickedFromSlotLocation.ToString & ProtectedStrings.GetString(14488) & userName.ToString)
                                                             Dim addResponse As CoreResponse
-                                                            If Me.m_Core.AddItemsToCart(shipItem, Me.PickOrder_CartList, userName, conversionFactor, addResponse) Then
+                                                            If Me.uoCoreLink.AddItemsToCart(shipItem, Me.PickOrder_CartList, userName, conversionFactor, addResponse) Then
                                                                 AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(14514) & shipItem.QtyToPick.ToString & ProtectedStrings.GetString(14422) & shipItem.ItemID.ToString & ProtectedStrings.GetString(14446) & shipItem.PickedFromSlotLocation.ToString)
-                                                                ' PickedItems keeps each line that was added
+                                                                ' _items keeps each line that was added
                                                                 ' together with its slot. The branch for lines whose
                                                                 ' slot is already set looks this list up by slot and
                                                                 ' item id.
-                                                                Me.PickedItems.Add(shipItem)
+                                                                Me._items.Add(shipItem)
                                                             Else
                                                                 shipItem.PickedFromSlotLocation = prevSlotLocation
                                                                 shipItem.QtyPicked = prevQtyPicked
@@ -272,38 +265,38 @@ Partial Public Class frmMain
                                                                 ' dialog opens again. A failure with IsError False
                                                                 ' and none of these codes does not retry.
                                                                 If addResponse.ErrCode = ErrorCode.UPCDUPLICATE Then
-                                                                    ShowScanError(ProtectedStrings.GetString(1510) & String.Format(ProtectedStrings.GetString(14568), New Object() {itemId, ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510), conversionFactor, shipItem.PickedFromSlotLocation, ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510)}), ProtectedStrings.GetString(14828), False)
+                                                                    ShowCAutoYesMessageBox(ProtectedStrings.GetString(1510) & String.Format(ProtectedStrings.GetString(14568), New Object() {itemId, ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510), conversionFactor, shipItem.PickedFromSlotLocation, ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510)}), ProtectedStrings.GetString(14828), False)
                                                                     AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(14872) & addResponse.ErrMsg)
 
                                                                     retryScan = True
                                                                 ElseIf addResponse.ErrCode = ErrorCode.UPCNOMATCH Then
-                                                                    ShowScanError(ProtectedStrings.GetString(14946), ProtectedStrings.GetString(13874), False)
+                                                                    ShowCAutoYesMessageBox(ProtectedStrings.GetString(14946), ProtectedStrings.GetString(13874), False)
                                                                     AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(15036) & addResponse.ErrMsg)
 
                                                                     retryScan = True
                                                                 ElseIf addResponse.ErrCode = ErrorCode.CARTSHIPASSIGNED Then
-                                                                    ShowScanError(ProtectedStrings.GetString(15146), ProtectedStrings.GetString(13874), False)
+                                                                    ShowCAutoYesMessageBox(ProtectedStrings.GetString(15146), ProtectedStrings.GetString(13874), False)
                                                                     AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(15234) & addResponse.ErrMsg)
 
                                                                     retryScan = True
                                                                 ElseIf addResponse.ErrCode = ErrorCode.CARTASSIGNSHIPCUSTID_MISMATCH Then
-                                                                    ShowScanError(ProtectedStrings.GetString(15340), ProtectedStrings.GetString(13874), False)
+                                                                    ShowCAutoYesMessageBox(ProtectedStrings.GetString(15340), ProtectedStrings.GetString(13874), False)
                                                                     AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(15414) & addResponse.ErrMsg)
 
                                                                     retryScan = True
                                                                 ElseIf addResponse.ErrCode = ErrorCode.CARTASSIGNSHIPLOCATION_MISMATCH Then
-                                                                    ShowScanError(ProtectedStrings.GetString(15528), ProtectedStrings.GetString(13874), False)
+                                                                    ShowCAutoYesMessageBox(ProtectedStrings.GetString(15528), ProtectedStrings.GetString(13874), False)
                                                                     AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(15606) & addResponse.ErrMsg)
 
                                                                     retryScan = True
                                                                 ElseIf addResponse.ErrCode = ErrorCode.CARTASSIGNED Then
-                                                                    ShowScanError(ProtectedStrings.GetString(15720) & addResponse.ErrMsg, ProtectedStrings.GetString(13874), False)
+                                                                    ShowCAutoYesMessageBox(ProtectedStrings.GetString(15720) & addResponse.ErrMsg, ProtectedStrings.GetString(13874), False)
                                                                     AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(15844) & addResponse.ErrMsg)
 
                                                                     retryScan = True
                                                                 ElseIf addResponse.IsError Then
                                                                     'Its an error but irrelevant to our prompt...give the error audio cue...exit
-                                                                    ShowScanError(ProtectedStrings.GetString(15956) & addResponse.ErrMsg, ProtectedStrings.GetString(13874), False)
+                                                                    ShowCAutoYesMessageBox(ProtectedStrings.GetString(15956) & addResponse.ErrMsg, ProtectedStrings.GetString(13874), False)
                                                                     AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(16082) & addResponse.ErrMsg)
 
                                                                     retryScan = True
@@ -328,10 +321,10 @@ Partial Public Class frmMain
                                             Loop While retryScan
                                             ' The counts are refreshed again after the loop, so
                                             ' they include any restore done after a failed add.
-                                            RefreshPickCounts()
+                                            Me.gvwPickingOrder.RefreshData()
                                         Else
                                             ' The slot is already known, so there is no prompt.
-                                            ' The add is sent only when a PickedItems entry
+                                            ' The add is sent only when a _items entry
                                             ' matches both this slot and this item id. With no
                                             ' match, QtyPicked still rises locally and no add is
                                             ' sent.
@@ -340,12 +333,12 @@ Partial Public Class frmMain
                                                 ' can be rolled back.
                                                 Dim TackedPicked As String = shipItem.QtyPicked
                                                 shipItem.QtyPicked += conversionFactor
-                                                For Each pickedItem As GalaxyShipmentItem In PickedItems
+                                                For Each pickedItem As GalaxyShipmentItem In _items
                                                     If pickedItem.PickedFromSlotLocation = shipItem.PickedFromSlotLocation And pickedItem.ItemID = shipItem.ItemID Then
                                                         AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(16156), conversionFactor, shipItem.ItemID, shipItem.PickedFromSlotLocation)
                                                         Dim cartAddResponse As CoreResponse
-                                                        If Me.m_Core.AddItemsToCart(shipItem, Me.PickOrder_CartList, userName, conversionFactor, cartAddResponse) Then
-                                                            ' On success the matching PickedItems entry takes
+                                                        If Me.uoCoreLink.AddItemsToCart(shipItem, Me.PickOrder_CartList, userName, conversionFactor, cartAddResponse) Then
+                                                            ' On success the matching _items entry takes
                                                             ' the line's new total.
                                                             pickedItem.QtyPicked = shipItem.QtyPicked
                                                             Exit For
@@ -353,7 +346,7 @@ Partial Public Class frmMain
                                                             shipItem.QtyPicked = TackedPicked
                                                             If cartAddResponse.ErrCode = ErrorCode.UPCDUPLICATE Then
                                                                 Dim rescan As Boolean = False
-                                                                ShowScanError(String.Format(ProtectedStrings.GetString(16288), New Object() {itemId, ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510), conversionFactor, ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510)}), ProtectedStrings.GetString(14828), rescan)
+                                                                ShowCAutoYesMessageBox(String.Format(ProtectedStrings.GetString(16288), New Object() {itemId, ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510), conversionFactor, ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510)}), ProtectedStrings.GetString(14828), rescan)
                                                                 AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(14872) & cartAddResponse.ErrMsg)
 
                                                                 ' Without a rescan request, the duplicate is only
@@ -367,27 +360,27 @@ Partial Public Class frmMain
                                                                 ProcessScanDataString(Me.ItemLastScanWasUPC)
                                                                 Exit For
                                                             ElseIf cartAddResponse.ErrCode = ErrorCode.UPCNOMATCH Then
-                                                                ShowScanError(ProtectedStrings.GetString(16874), ProtectedStrings.GetString(13874), False)
+                                                                ShowCAutoYesMessageBox(ProtectedStrings.GetString(16874), ProtectedStrings.GetString(13874), False)
                                                                 AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(15036) & cartAddResponse.ErrMsg)
 
                                                                 Exit For
                                                             ElseIf cartAddResponse.ErrCode = ErrorCode.CARTSHIPASSIGNED Then
-                                                                ShowScanError(ProtectedStrings.GetString(16960), ProtectedStrings.GetString(13874), False)
+                                                                ShowCAutoYesMessageBox(ProtectedStrings.GetString(16960), ProtectedStrings.GetString(13874), False)
                                                                 AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(15234) & cartAddResponse.ErrMsg)
 
                                                                 Exit For
                                                             ElseIf cartAddResponse.ErrCode = ErrorCode.CARTASSIGNSHIPCUSTID_MISMATCH Then
-                                                                ShowScanError(ProtectedStrings.GetString(17044), ProtectedStrings.GetString(13874), False)
+                                                                ShowCAutoYesMessageBox(ProtectedStrings.GetString(17044), ProtectedStrings.GetString(13874), False)
                                                                 AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(15414) & cartAddResponse.ErrMsg)
 
                                                                 Exit For
                                                             ElseIf cartAddResponse.ErrCode = ErrorCode.CARTASSIGNSHIPLOCATION_MISMATCH Then
-                                                                ShowScanError(ProtectedStrings.GetString(17114), ProtectedStrings.GetString(13874), False)
+                                                                ShowCAutoYesMessageBox(ProtectedStrings.GetString(17114), ProtectedStrings.GetString(13874), False)
                                                                 AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(15606) & cartAddResponse.ErrMsg)
 
                                                                 Exit For
                                                             ElseIf cartAddResponse.ErrCode = ErrorCode.CARTASSIGNED Then
-                                                                ShowScanError(ProtectedStrings.GetString(17188) & cartAddResponse.ErrMsg, ProtectedStrings.GetString(13874), False)
+                                                                ShowCAutoYesMessageBox(ProtectedStrings.GetString(17188) & cartAddResponse.ErrMsg, ProtectedStrings.GetString(13874), False)
                                                                 AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(15844) & cartAddResponse.ErrMsg)
 
                                                                 Exit For
@@ -419,9 +412,9 @@ Partial Public Class frmMain
                         Else
                             ' The UPC is not known to the core. The raw scan is written to the
                             ' activity log because there is no item to show.
-                            Audible_Notification_Bad_Read()
-                            LogUserActivity(New UserActivity(UserActivity.ActivityType.UnknownScannedItem, LoggedOnUser.UserID, m_Shipment.SalesOrder.Formatted_SalesOrderNo, m_Shipment.SalesOrder.CustID, scanData))
-                            ShowScanError(String.Format(ProtectedStrings.GetString(17308), scanData), ProtectedStrings.GetString(17412), False)
+                            DisableScanner()
+                            LogActivityDetail(New UserActivity(UserActivity.ActivityType.UnknownScannedItem, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID, scanData))
+                            ShowCAutoYesMessageBox(String.Format(ProtectedStrings.GetString(17308), scanData), ProtectedStrings.GetString(17412), False)
                         End If
                     End If
                 ' Only carts that are not yet on the shipment are acted on. AndAlso skips reading
@@ -430,10 +423,10 @@ Partial Public Class frmMain
                 Case RunState.VerifyCarts
                     If Regex.IsMatch(scanData, ProtectedStrings.GetString(2754)) Then
                         Dim cartResponse As CartResponse = Nothing
-                        If Me.m_Core.LookupCartbyCartId(scanData, cartResponse) AndAlso Not m_Shipment.CartList.Contains(cartResponse.Cart) Then
+                        If Me.uoCoreLink.LookupCartbyCartId(scanData, cartResponse) AndAlso Not CurrentOrder.CartList.Contains(cartResponse.Cart) Then
                             'This cart wasn't assigned to this shipment before
                             If cartResponse.Cart.ShipKey = 0 Then
-                                If AssignCarttoShipment(cartResponse) Then
+                                If ProcessOrder(cartResponse) Then
                                     ' The carts grid is refreshed only after a successful
                                     ' assignment.
                                     Me.gvwCarts.RefreshData()
@@ -441,15 +434,15 @@ Partial Public Class frmMain
                                     BigMessageBox.Show(ProtectedStrings.GetString(12556), ProtectedStrings.GetString(12640), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                                 End If
                             Else
-                                Audible_Notification_Bad_Read()
+                                DisableScanner()
                                 AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(12716), cartResponse.Cart.CartId)
                                 Dim result As DialogResult = BigMessageBox.Show(String.Format(ProtectedStrings.GetString(17456), cartResponse.Cart.CartId), ProtectedStrings.GetString(12976), Windows.Forms.MessageBoxButtons.YesNo, Windows.Forms.MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
                                 If result = Windows.Forms.DialogResult.Yes Then
                                     AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(13018), cartResponse.Cart.CartId)
-                                    Using frmAuth2 As New frmMgrOverride(Me.SecurePwd, 1)
+                                    Using frmAuth2 As New frmMgrOverride(Me.userList, 1)
                                         frmAuth2.ShowDialog()
                                         If frmAuth2.mgrApproved Then
-                                            If AssignCarttoShipment(cartResponse) Then
+                                            If ProcessOrder(cartResponse) Then
                                                 Me.gvwCarts.RefreshData()
                                             Else
                                                 BigMessageBox.Show(ProtectedStrings.GetString(12556), ProtectedStrings.GetString(12640), Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -461,7 +454,7 @@ Partial Public Class frmMain
                                 End If
                                 ' As in the other states, the input is reset after the prompt for
                                 ' a cart on another shipment, whatever the answer.
-                                ResetScanInput()
+                                EnableScanner()
                             End If
                         End If
                     End If
@@ -471,7 +464,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             ' The current state is logged with the exception. The scan is lost and the user sees
             ' nothing, so a repeated scan is the only way to recover.
-            AppLogger.LogMsg(LogLevel.LogMajor, ProtectedStrings.GetString(17582), ProtectedStrings.GetString(12178), ProtectedStrings.GetString(4402), ex.ToString, Me.CurrentState.ToString)
+            AppLogger.LogMsg(LogLevel.LogMajor, ProtectedStrings.GetString(17582), ProtectedStrings.GetString(12178), ProtectedStrings.GetString(4402), ex.ToString, Me.m_CurrentState.ToString)
         End Try
     End Sub
 

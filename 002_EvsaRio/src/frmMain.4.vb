@@ -78,7 +78,7 @@ Partial Public Class frmMain
     ''' <summary>
     '''     Cart barcodes that have been accepted during verifycarts phase
     ''' </summary>
-    Private AcceptedCartBarcodes As List(Of String)
+    Private AcceptedCartBarcodes As New List(Of String)
 
 #End Region
 
@@ -174,7 +174,7 @@ Partial Public Class frmMain
 
             Dim Resp As CoreResponse = Nothing
 
-            If CoreControl.AssignCarttoShipment(CartResponse.Cart.CartId, CurrentOrder.Shipment.ShipKey, Resp) Then
+            If uoCoreLink.AssignCarttoShipment(CartResponse.Cart.CartId, CurrentOrder.Shipment.ShipKey, Resp) Then
                 ' The cart joins CartList only after the service accepts the assignment, so
                 ' VerifyCarts lists only assigned carts.
                 CurrentOrder.CartList.Add(CartResponse.Cart)
@@ -185,7 +185,7 @@ Partial Public Class frmMain
             End If
 
             ' The activity is logged whether or not the assignment succeeded.
-            LogUserActivity(New UserActivity(UserActivity.ActivityType.AssignCartToShipmentDetail_Start, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID, CartResponse.Cart.CartId))
+            LogActivityDetail(New UserActivity(UserActivity.ActivityType.AssignCartToShipmentDetail_Start, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID, CartResponse.Cart.CartId))
 
             ' The result comes from Resp.IsError, not from the Boolean that AssignCarttoShipment
             ' returned.
@@ -209,16 +209,16 @@ Partial Public Class frmMain
 
         ' The trigger reaction is set together with the scan state: a disabled scanner gives the
         ' bad-scan beep.
-        E.ScanDisable(S.ScannerId)
-        E.SetAction(S.ScannerId, ActionCommand.BEEP_BAD_SCAN)
+        _barEngine.ScanDisable(_currentScanner.ScannerId)
+        _barEngine.SetAction(_currentScanner.ScannerId, ActionCommand.BEEP_BAD_SCAN)
 
     End Sub
 
     Private Sub EnableScanner()
 
         ' An enabled scanner is paired with the good-scan beep action.
-        E.ScanEnable(S.ScannerId)
-        E.SetAction(S.ScannerId, ActionCommand.BEEP_GOOD_SCAN)
+        _barEngine.ScanEnable(_currentScanner.ScannerId)
+        _barEngine.SetAction(_currentScanner.ScannerId, ActionCommand.BEEP_GOOD_SCAN)
 
     End Sub
 
@@ -367,7 +367,7 @@ Partial Public Class frmMain
                 bsiCoreStatus.Caption = My.Settings.LogPrefix & "Disconncted"
                 ' Error messages build up in the tooltip across disconnects until a successful
                 ' authentication clears them.
-                bsiCoreStatus.SuperTip.Items.Add(CoreControl.LastErrorMessage)
+                bsiCoreStatus.SuperTip.Items.Add(uoCoreLink.LastErrorMessage)
                 bsiCoreStatus.ItemAppearance.Normal.BackColor = Color.Red
                 bsiCoreStatus.ItemAppearance.Normal.ForeColor = Color.White
             End If
@@ -393,7 +393,7 @@ Partial Public Class frmMain
 
                 'Only force the state back to the userlogin record if we're actually logging in
                 If m_CurrentState = RunState.UserLogin Then
-                    Org__StartupUserControl()
+                    RefreshUserList()
                 End If
 
                 ' _RememberUserId decides where authentication leads: back to user login, or on to
@@ -500,10 +500,12 @@ Partial Public Class frmMain
 
                 Case RunState.UserLogin
 
-                    Org__StartupUserControl()  'Reset the user identity control
+                    RefreshUserList()  'Reset the user identity control
 
                 Case RunState.SelectSO
-                    PerformSalesOrderStartup()     'Perform WebService call to get list of open orders
+                    ' The list loads only while its page shows, so the page comes first.
+                    XtraTabControl1.SelectedTabPage = tabSelectSO
+                    RefreshOrderList()     'Perform WebService call to get list of open orders
                     AppLogger.LogMsg(LogLevel.INFO, "Starting with ship priority " & sspActive.ToString & ", active sales order status " & sosActive.ToString)
 
                 Case RunState.ProcessPick

@@ -21,12 +21,12 @@ Partial Public Class frmMain
    Inherits DevExpress.XtraEditors.XtraForm
 
    Private Sub gvwPickingOrder_DoubleClick(sender As Object, e As EventArgs) Handles gvwPickingOrder.DoubleClick
-      If gCFG.AppSuspended Then Return
+      If App.Configuration.AppSuspended Then Return
 
       Dim ScreenId As Integer = 72 'SelectSalesOrder
       Dim Filter As New List(Of Integer)
       Filter.Add(ScreenId)
-      Dim UserHasSecurity As Boolean = dlFuncAuth.UserAuthorized(CurrentOperator.Groups, Me.GalaxyFunctions, Filter)
+      Dim UserHasSecurity As Boolean = dlFuncAuth.UserAuthorized(ThisUser.Groups, uoCoreLink.Functions, Filter)
 
       ' An unauthorized operator gets only a log entry and no message on screen.
       If Not UserHasSecurity Then
@@ -37,10 +37,10 @@ Partial Public Class frmMain
 
       Try
          '-->A manager has to approve every pick
-         Using MgrOverride As New frmMgrOverride(CurrentUser, 2)
+         Using MgrOverride As New frmMgrOverride(userList, 2)
             MgrOverride.ShowDialog()
             If MgrOverride.mgrApproved Then
-               Dim UserName As String = If(CurrentOperator?.UserName, String.Empty)
+               Dim UserName As String = If(ThisUser?.UserName, String.Empty)
                Dim DoubleClickGridView As GridView = CType(sender, GridView)
                Dim focusedRowHandle As Integer = DoubleClickGridView.GetSelectedRows(0)
 
@@ -65,7 +65,7 @@ Partial Public Class frmMain
                   Return
                End If
 
-               AppLogger.LogMsgUncond(LogLevel.Debug, "frmPendingSalesOrders:gvwPendingSalesOrders_DoubleClick - Row Confirmed", CurrentOperator.ToString(), rowView.ToString())
+               AppLogger.LogMsgUncond(LogLevel.Debug, "frmPendingSalesOrders:gvwPendingSalesOrders_DoubleClick - Row Confirmed", ThisUser.ToString(), rowView.ToString())
 
                Using InputKeypad As New frmKeypad
                   InputKeypad.Caption = $"Enter Quantity for Item #{rowView.ItemID}"
@@ -93,11 +93,8 @@ Partial Public Class frmMain
                '-->If we have to add a new record to the DB
                If Not rowView.IsPickFromLocationSet Then
 
-                  '-->Get Inputs from Radio buttons
-                  GetStagingSelection()
-
                   '-->Display Scan Form
-                  Using InputScanForm As New frmScanItem(cTransProcessor, wORSCorderReview, rowView.ItemID, Nothing, QtyPicked, rowView.QtyToPick)
+                  Using InputScanForm As New frmScanItem(_barEngine, uoCoreLink, rowView.ItemID, Nothing, QtyPicked, rowView.QtyToPick)
                      ' Cancelling the scan leaves the row untouched.
                      If InputScanForm.ShowDialog() = DialogResult.OK Then
                         ' These are saved so a rejected AddItemsToCart can put the row back
@@ -111,15 +108,15 @@ Partial Public Class frmMain
                         rowView.QtyPicked += QtyPicked
 
                         Dim coreResp As CoreResponse = Nothing
-                        If wORSCorderReview.AddItemsToCart(rowView, gCFG, UserName, QtyPicked, coreResp) Then
+                        If uoCoreLink.AddItemsToCart(rowView, PickOrder_CartList, UserName, QtyPicked, coreResp) Then
                            '-->Add a line to the UserActivities Log
-                           LogNewUserActivity(New UserActivity(UserActivity.ActivityType.PickItem, CurrentOperator.UserID, wSelectedSalesOrder.SalesOrder.Formatted_SalesOrderNo, wSelectedSalesOrder.SalesOrder.CustID, $"Picked Item: {rowView.ItemID}, and Quantity {QtyPicked}"))
+                           LogActivityDetail(New UserActivity(UserActivity.ActivityType.PickItem, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID, $"Picked Item: {rowView.ItemID}, and Quantity {QtyPicked}"))
                            ' The grid is refreshed and the row recorded only after the cart
                            ' accepted the pick.
                            gvwPickingOrder.RefreshData()
                            ' The row is added on every successful pick, so a row picked twice is
                            ' added twice.
-                           NewItemsPickedList.Add(rowView)
+                           _items.Add(rowView)
                         Else
                            rowView.PickedFromSlotLocation = PreviousPickedNote
                            rowView.QtyPicked = PreviousQtyPicked
@@ -130,22 +127,22 @@ Partial Public Class frmMain
                               ' The blank arguments put two spaces between the parts, e.g. "Item:
                               ' A100  Quantity: 3  This lot was already picked. Please scan a
                               ' different lot".
-                              TextToSpeech(String.Format("Item: {0}{1}{2}Quantity: {3}{4}{5}This lot was already picked. Please scan a different lot", rowView.ItemID, " ", " ", QtyPicked, " ", " "), "Lot Picked", False)
+                              ShowCAutoYesMessageBox(String.Format("Item: {0}{1}{2}Quantity: {3}{4}{5}This lot was already picked. Please scan a different lot", rowView.ItemID, " ", " ", QtyPicked, " ", " "), "Lot Picked", False)
                               AppLogger.LogMsgUncond(LogLevel.Error, "Quantity has already been picked for this lot or the item has already been picked: " & coreResp.ErrMsg)
                            ElseIf coreResp.ErrCode = ErrorCode.StageLocationError Then
-                              TextToSpeech("Please scan a slot to begin picking from", "Error", False)
+                              ShowCAutoYesMessageBox("Please scan a slot to begin picking from", "Error", False)
                               AppLogger.LogMsgUncond(LogLevel.Error, "Invalid Stage Location Code. Longer than 3 Characters: " & coreResp.ErrMsg)
                            ElseIf coreResp.ErrCode = ErrorCode.NonStageLocationError Then
-                              TextToSpeech("Invalid slot. Please scan a different slot to pick from", "Error", False)
+                              ShowCAutoYesMessageBox("Invalid slot. Please scan a different slot to pick from", "Error", False)
                               AppLogger.LogMsgUncond(LogLevel.Error, "Invalid Slot Scan. Out of Stock?: " & coreResp.ErrMsg)
                            ElseIf coreResp.ErrCode = ErrorCode.LotLimitReached Then
-                              TextToSpeech("Cannot pick any more of this lot", "Error", False)
+                              ShowCAutoYesMessageBox("Cannot pick any more of this lot", "Error", False)
                               AppLogger.LogMsgUncond(LogLevel.Error, "Lot limit reached, more of this lot cannot be selected: " & coreResp.ErrMsg)
                            ElseIf coreResp.ErrCode = ErrorCode.PickTooMuchFromLot Then
-                              TextToSpeech("More cases were picked than required", "Error", False)
+                              ShowCAutoYesMessageBox("More cases were picked than required", "Error", False)
                               AppLogger.LogMsgUncond(LogLevel.Error, "Quantity exceeds limit: " & coreResp.ErrMsg)
                            ElseIf coreResp.ErrCode = ErrorCode.ItemLimitReached Then
-                              TextToSpeech("The quantity of this item has reached its max", "Error", False)
+                              ShowCAutoYesMessageBox("The quantity of this item has reached its max", "Error", False)
                               AppLogger.LogMsgUncond(LogLevel.Error, "Cannot pick any more of this source code: " & coreResp.ErrMsg)
                            End If
 
@@ -153,9 +150,6 @@ Partial Public Class frmMain
                         End If
                      End If
                   End Using
-                  ' This runs after the scan form closes whether the scan was accepted, cancelled
-                  ' or rejected.
-                  ResetStagingSelection()
                Else
                   '-->Pick from this same location again
                   ExistingQtyTotal = rowView.QtyPicked
@@ -167,33 +161,33 @@ Partial Public Class frmMain
                   Dim coreResp As CoreResponse = Nothing
                   ' This uses the same cart call and the same spoken error handling as the
                   ' new-location path.
-                  If wORSCorderReview.AddItemsToCart(rowView, gCFG, UserName, QtyPicked, coreResp) Then
+                  If uoCoreLink.AddItemsToCart(rowView, PickOrder_CartList, UserName, QtyPicked, coreResp) Then
                      '-->Add a line to the UserActivities Log
-                     LogNewUserActivity(New UserActivity(UserActivity.ActivityType.PickItem, CurrentOperator.UserID, wSelectedSalesOrder.SalesOrder.Formatted_SalesOrderNo, wSelectedSalesOrder.SalesOrder.CustID, $"Picked Item: {rowView.ItemID}, and Quantity {QtyPicked}"))
+                     LogActivityDetail(New UserActivity(UserActivity.ActivityType.PickItem, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID, $"Picked Item: {rowView.ItemID}, and Quantity {QtyPicked}"))
                      gvwPickingOrder.RefreshData()
-                     NewItemsPickedList.Add(rowView)
+                     _items.Add(rowView)
                   Else
                      ' Only the quantity needs restoring here because the slot location was not
                      ' touched on this path.
                      rowView.QtyPicked = ExistingQtyTotal
 
                      If coreResp.ErrCode = ErrorCode.LotPicked Then
-                        TextToSpeech(String.Format("Item: {0}{1}{2}Quantity: {3}{4}{5}This lot was already picked. Please scan a different lot", rowView.ItemID, " ", " ", QtyPicked, " ", " "), "Lot Picked", False)
+                        ShowCAutoYesMessageBox(String.Format("Item: {0}{1}{2}Quantity: {3}{4}{5}This lot was already picked. Please scan a different lot", rowView.ItemID, " ", " ", QtyPicked, " ", " "), "Lot Picked", False)
                         AppLogger.LogMsgUncond(LogLevel.Error, "Quantity has already been picked for this lot or the item has already been picked: " & coreResp.ErrMsg)
                      ElseIf coreResp.ErrCode = ErrorCode.StageLocationError Then
-                        TextToSpeech("Please scan a slot to begin picking from", "Error", False)
+                        ShowCAutoYesMessageBox("Please scan a slot to begin picking from", "Error", False)
                         AppLogger.LogMsgUncond(LogLevel.Error, "Invalid Stage Location Code. Longer than 3 Characters: " & coreResp.ErrMsg)
                      ElseIf coreResp.ErrCode = ErrorCode.NonStageLocationError Then
-                        TextToSpeech("Invalid slot. Please scan a different slot to pick from", "Error", False)
+                        ShowCAutoYesMessageBox("Invalid slot. Please scan a different slot to pick from", "Error", False)
                         AppLogger.LogMsgUncond(LogLevel.Error, "Invalid Slot Scan. Out of Stock?: " & coreResp.ErrMsg)
                      ElseIf coreResp.ErrCode = ErrorCode.LotLimitReached Then
-                        TextToSpeech("Cannot pick any more of this lot", "Error", False)
+                        ShowCAutoYesMessageBox("Cannot pick any more of this lot", "Error", False)
                         AppLogger.LogMsgUncond(LogLevel.Error, "Lot limit reached, more of this lot cannot be selected: " & coreResp.ErrMsg)
                      ElseIf coreResp.ErrCode = ErrorCode.PickTooMuchFromLot Then
-                        TextToSpeech("More cases were picked than required", "Error", False)
+                        ShowCAutoYesMessageBox("More cases were picked than required", "Error", False)
                         AppLogger.LogMsgUncond(LogLevel.Error, "Quantity exceeds limit: " & coreResp.ErrMsg)
                      ElseIf coreResp.ErrCode = ErrorCode.ItemLimitReached Then
-                        TextToSpeech("The quantity of this item has reached its max", "Error", False)
+                        ShowCAutoYesMessageBox("The quantity of this item has reached its max", "Error", False)
                         AppLogger.LogMsgUncond(LogLevel.Error, "Cannot pick any more of this source code: " & coreResp.ErrMsg)
                      End If
                   End If
@@ -206,19 +200,19 @@ Partial Public Class frmMain
       Catch ex As Exception
          ' Any failure in the pick flow is only logged with the current state, and the operator
          ' sees no message.
-         AppLogger.LogMsg(LogLevel.Error, "{0}:{1} - Exception: {2} State: {3}", "frmMain", "gvwPickingOrder_DoubleClick", ex.ToString(), CurrentState.ToString())
+         AppLogger.LogMsg(LogLevel.Error, "{0}:{1} - Exception: {2} State: {3}", "frmMain", "gvwPickingOrder_DoubleClick", ex.ToString(), m_CurrentState.ToString())
       End Try
 
    End Sub
 
 
    Private Sub gvwOpenSalesOrders_DoubleClick(sender As Object, e As EventArgs) Handles gvwOpenSalesOrders.DoubleClick
-      If gCFG.AppSuspended Then Return
+      If App.Configuration.AppSuspended Then Return
 
       Dim ScreenId As Integer = 76 'SelectSalesOrderForPicking 
       Dim Filter As New List(Of Integer)
       Filter.Add(ScreenId)
-      Dim UserHasSecurity As Boolean = dlFuncAuth.UserAuthorized(CurrentOperator.Groups, Me.GalaxyFunctions, Filter)
+      Dim UserHasSecurity As Boolean = dlFuncAuth.UserAuthorized(ThisUser.Groups, uoCoreLink.Functions, Filter)
 
       If Not UserHasSecurity Then
          Dim UnAuthMessage As String = String.Format("User is Not Authorized to perform this function, SalesOrderControl: gvwOpenSalesOrders_DoubleClick")
@@ -232,7 +226,7 @@ Partial Public Class frmMain
       If salesorder Is Nothing Then Return
 
       Dim SelectedSalesOrderNo As String = salesorder.TranNo
-      Dim so_SO As GalaxySalesOrder = OpenSOMgr(SelectedSalesOrderNo)
+      Dim so_SO As GalaxySalesOrder = salesOrders(SelectedSalesOrderNo)
       Dim response As GalaxyOrderResponse = Nothing
 
       ' wpickstagedSO is True only when the order is already in Processing status.
@@ -240,15 +234,15 @@ Partial Public Class frmMain
 
       ' These are cleared before the selection call, so a failed selection leaves no order
       ' selected and empty pick lists.
-      PickItemsList.Clear()
-      wSelectedSalesOrder = Nothing
-      NewItemsPickedList.Clear()
+      _items.Clear()
+      CurrentOrder = Nothing
+      _items.Clear()
 
-      If wORSCorderReview.SelectSalesOrderForPicking(SelectedSalesOrderNo, response) Then
+      If uoCoreLink.SelectSalesOrderForPicking(SelectedSalesOrderNo, response) Then
          ' Instruction state from the previous order is reset so a failed lookup below cannot show
          ' stale instructions.
-         InstructionsError = Nothing
-         HasInstructions = False
+         _pickingPDFMessage = Nothing
+         _pickingPDFLoaded = False
          PickWithSubstitutions = False
          PdfViewer1.CloseDocument()
          lciInstructions.ContentVisible = False
@@ -256,7 +250,7 @@ Partial Public Class frmMain
          PicklistItems = New List(Of GalaxyShipmentItem)
 
          '-->Get our Picking Order
-         wSelectedSalesOrder = response.Order.Clone
+         CurrentOrder = response.Order.Clone
 
          '-->Process the pick list into a new table
          Dim PickingData As New BindingList(Of GalaxyShipmentItem)
@@ -270,19 +264,19 @@ Partial Public Class frmMain
 
          '-->Populate Picking Terminal Header Panel
          lblPickOrder_Carts.Text = ""
-         lblPickCustomer.Text = "Customer: " & wSelectedSalesOrder.SalesOrder.CustName
+         lblPickCustomer.Text = "Customer: " & CurrentOrder.SalesOrder.CustName
          lblPickSalesOrder.Text = "Sales Order #: " & SelectedSalesOrderNo
-         lblPickCustPO.Text = "Customer PO: " & wSelectedSalesOrder.SalesOrder.CustPONo
-         lblPickOrderShipVia.Text = "Ship Method: " & wSelectedSalesOrder.SalesOrder.ShipMethodId
+         lblPickCustPO.Text = "Customer PO: " & CurrentOrder.SalesOrder.CustPONo
+         lblPickOrderShipVia.Text = "Ship Method: " & CurrentOrder.SalesOrder.ShipMethodId
          lblShipToOrder.Text = "Ship To: " & salesorder.Formatted_ShipToCityState
 
          '-->Customer Comments alert for attention
-         recComments.Text = wSelectedSalesOrder.SalesOrder.CommentsAsString
+         recComments.Text = CurrentOrder.SalesOrder.CommentsAsString
 
          lciComments.ContentVisible = True
          lciInstructions.ContentVisible = False
          '-->Load the PDF file with a Stream
-         If wSelectedSalesOrder.SalesOrder.ShipPriority = 2 Or wSelectedSalesOrder.SalesOrder.ShipPriority = 1 Then
+         If CurrentOrder.SalesOrder.ShipPriority = 2 Or CurrentOrder.SalesOrder.ShipPriority = 1 Then
 
             lciInstructions.ContentVisible = True
             ' The red icon stays unless one of the PDFs below actually loads.
@@ -291,30 +285,30 @@ Partial Public Class frmMain
             ' Only the root of the path is checked, e.g. "Z:\" for "Z:\Docs\WI", so a missing
             ' subfolder falls through to the file checks below.
             If Not Directory.Exists(Path.GetPathRoot(App.Configuration.WorkInstructionsPath)) Then
-               InstructionsError = $"Base file path is inaccessible. {Path.GetPathRoot(App.Configuration.WorkInstructionsPath)} Drive is unmapped or not configured. Call IT."
-               HasInstructions = False
+               _pickingPDFMessage = $"Base file path is inaccessible. {Path.GetPathRoot(App.Configuration.WorkInstructionsPath)} Drive is unmapped or not configured. Call IT."
+               _pickingPDFLoaded = False
 
             Else
-               Dim WorkInstructions As String = Path.Combine(App.Configuration.WorkInstructionsPath, wSelectedSalesOrder.WorkInstructionsFileName())
+               Dim WorkInstructions As String = Path.Combine(App.Configuration.WorkInstructionsPath, CurrentOrder.WorkInstructionsFileName())
                ' A customer-level OTHER_ADDITIONAL_SHIPPING.pdf under
                ' WorkInstructionsPath\CustName takes precedence over the order's own work
                ' instructions file.
-               Dim OASPath As String = Path.Combine(App.Configuration.WorkInstructionsPath, wSelectedSalesOrder.SalesOrder.CustName, "OTHER_ADDITIONAL_SHIPPING.pdf")
+               Dim OASPath As String = Path.Combine(App.Configuration.WorkInstructionsPath, CurrentOrder.SalesOrder.CustName, "OTHER_ADDITIONAL_SHIPPING.pdf")
                If File.Exists(OASPath) = False Then
                   If File.Exists(WorkInstructions) = False Then
-                     InstructionsError = "WorkInstructions file not found. " & WorkInstructions
-                     HasInstructions = False
+                     _pickingPDFMessage = "WorkInstructions file not found. " & WorkInstructions
+                     _pickingPDFLoaded = False
 
                   Else
 
-                     HasInstructions = True
-                     InstructionsError = Nothing
+                     _pickingPDFLoaded = True
+                     _pickingPDFMessage = Nothing
                      btnInstructions.ImageOptions.Image = My.Resources.Clipboard_Icon_32x32
                      PdfViewer1.LoadDocument(WorkInstructions)
                   End If
                Else
-                  InstructionsError = Nothing
-                  HasInstructions = True
+                  _pickingPDFMessage = Nothing
+                  _pickingPDFLoaded = True
                   btnInstructions.ImageOptions.Image = My.Resources.Clipboard_Icon_32x32
                   PdfViewer1.LoadDocument(OASPath)
                End If
@@ -330,7 +324,7 @@ Partial Public Class frmMain
          ChangeState(RunState.ReviewComments)
 
          '-->Add a line to the UserActivities Log
-         LogNewUserActivity(New UserActivity(UserActivity.ActivityType.ORStoRevSODoubleClick, CurrentOperator.UserID, wSelectedSalesOrder.SalesOrder.Formatted_SalesOrderNo, wSelectedSalesOrder.SalesOrder.CustID))
+         LogActivityDetail(New UserActivity(UserActivity.ActivityType.ORStoRevSODoubleClick, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID))
 
       Else
          ' Only these two codes reach the operator. Any other failure is silent apart from the
@@ -354,7 +348,7 @@ Partial Public Class frmMain
    Private Sub btnNavigator_ButtonClick(sender As Object, e As NavigatorButtonClickEventArgs)
       If e.Button.ButtonType = NavigatorButtonType.Remove Then
 
-         Using AuthOverride As New frmMgrOverride(CurrentUser, 1)
+         Using AuthOverride As New frmMgrOverride(userList, 1)
             AuthOverride.ShowDialog()
             If AuthOverride.mgrApproved Then
                ' Leaving Handled False lets the navigator carry out the removal itself once a
@@ -373,7 +367,7 @@ Partial Public Class frmMain
    End Sub
 
    Private Sub btnOpenSORefresh_Click(sender As Object, e As EventArgs) Handles btnOpenSORefresh.Click
-      LoadOpenSalesOrders()
+      RefreshOrderList()
    End Sub
 
 End Class

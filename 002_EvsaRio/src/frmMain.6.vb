@@ -19,28 +19,28 @@ Partial Public Class frmMain
     Inherits DevExpress.XtraEditors.XtraForm
 
     ''' <summary>
-    ''' This does nothing unless the order selection group is shown. unpickedOrderedList gets every
+    ''' This does nothing unless the order selection group is shown. salesOrders gets every
     ''' returned order, but the grid only gets unlocked orders and orders locked for picking by the
     ''' current user.
     ''' </summary>
     Private Sub RefreshOrderList()
-        If gbxSelectSO.Visible = False Then
+        If tabSelectSO.Visible = False Then
             Exit Sub
         End If
-        lblSelectSOFilterStatus.Text = String.Format("Current Filter: Order Type = {0}Priority, Status = {1}", gOrderTypeFilter.ToString, gStatusTypeFilter.ToString)
+        lblSelectSOFilterStatus.Text = String.Format("Current Filter: Order Type = {0}Priority, Status = {1}", sspActive.ToString, sosActive.ToString)
         Dim gRangeResponse As SalesOrderListResponse = Nothing
-        unpickedOrderedList = New SortedList(Of String, GalaxySalesOrder)
-        If _GPData.GetOpenSalesOrdersToPick(gOrderTypeFilter, gStatusTypeFilter, gRangeResponse) = True Then
+        salesOrders = New SortedList(Of String, GalaxySalesOrder)
+        If uoCoreLink.GetOpenSalesOrdersToPick(sspActive, sosActive, gRangeResponse) = True Then
             Dim gSOList As New BindingList(Of GalaxySalesOrder)
             Dim gAssignedSOList As New BindingList(Of GalaxySalesOrder)
             For Each gSO As GalaxySalesOrder In gRangeResponse.SalesOrders
                 ' SortedList.Add throws on a duplicate key, so each TranNo must appear once in the
                 ' response.
-                unpickedOrderedList.Add(gSO.TranNo, gSO)
-                If gSO.Locked = False Or (gSO.Locked = True And gSO.LockedReason = ShipmentStatus.Picking And gSO.LockedBy = _gCurrentUser) Then
+                salesOrders.Add(gSO.TranNo, gSO)
+                If gSO.Locked = False Or (gSO.Locked = True And gSO.LockedReason = ShipmentStatus.Picking And gSO.LockedBy = ThisUser.UserName) Then
                     ' An order this user already has open for picking is re-marked Immediate
                     ' priority.
-                    If gSO.Locked = True And gSO.LockedReason = ShipmentStatus.Picking And gSO.LockedBy = _gCurrentUser Then
+                    If gSO.Locked = True And gSO.LockedReason = ShipmentStatus.Picking And gSO.LockedBy = ThisUser.UserName Then
                         gSO.ShipPriority = SageShipPriority.Immediate
                     End If
                     gSOList.Add(gSO)
@@ -62,7 +62,7 @@ Partial Public Class frmMain
     Private Sub btnProcessPick_Click(sender As Object, e As EventArgs) Handles btnProcessPick.Click
         ' Processing is blocked while an order is loaded and the pick timer is stopped. With no
         ' order loaded, it goes straight to ProcessPick.
-        If (_gOrderLoaded = True) And (_gPickTimerRunning = False) Then
+        If (CurrentOrder IsNot Nothing) And (_gPickTimerRunning = False) Then
             BigMessageBox.Show("YOU ARE CURRENTLY ON BREAK" & vbNewLine & "PLEASE PRESS UN-PAUSE BEFORE PROCESSING ORDER.", "Error.", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, 0)
         Else
             ChangeState(RunState.ProcessPick)
@@ -80,32 +80,32 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub PauseOrder()
 
-        If _gCurrentState <> RunState.ProcessPick Then
+        If m_CurrentState <> RunState.ProcessPick Then
             Exit Sub
         End If
 
-        _gCurrentOrder.SalesOrder.Status = SalesOrderStatus.Pick_OnHold_PartialPick
+        CurrentOrder.SalesOrder.Status = SalesOrderStatus.Pick_OnHold_PartialPick
 
-        _gCurrentOrder.SalesOrder.Locked = False
-        _gCurrentOrder.SalesOrder.LockedBy = Nothing
-        _gCurrentOrder.SalesOrder.LockedReason = ShipmentStatus.NotSet
+        CurrentOrder.SalesOrder.Locked = False
+        CurrentOrder.SalesOrder.LockedBy = Nothing
+        CurrentOrder.SalesOrder.LockedReason = ShipmentStatus.NotSet
 
         Dim gCoreResponse As CoreResponse = Nothing
-        If _GPData.PausePickOrder(_gCurrentOrder, gCoreResponse) = False AndAlso gCoreResponse.IsError = False Then
+        If uoCoreLink.PausePickOrder(CurrentOrder, gCoreResponse) = False AndAlso gCoreResponse.IsError = False Then
             BigMessageBox.Show(gCoreResponse.ErrMsg, "ERROR PAUSING PICK", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
             AppLogger.LogMsgUncond(LogLevel.ErrorMsg, "ERROR PAUSING ORDER IN SQL." & gCoreResponse.ErrMsg)
         Else
 
-            AppLogger.LogMsgUncond(LogLevel.InfoMsg, "PAUSED SHIPMENT WITH SO #: " & _gCurrentOrder.SalesOrder.TranNo)
+            AppLogger.LogMsgUncond(LogLevel.InfoMsg, "PAUSED SHIPMENT WITH SO #: " & CurrentOrder.SalesOrder.TranNo)
         End If
 
-        ' This must run before _gCurrentOrder is set to Nothing below, because it reads the order.
-        LogActivityDetail(New UserActivity(UserActivity.ActivityType.S11_PartialPickHit, _currentUser.UserID, _gCurrentOrder.SalesOrder.Formatted_SalesOrderNo, _gCurrentOrder.SalesOrder.CustID))
+        ' This must run before CurrentOrder is set to Nothing below, because it reads the order.
+        LogActivityDetail(New UserActivity(UserActivity.ActivityType.S11_PartialPickHit, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID))
 
 
         ChangeState(RunState.SelectSO)
-        _gScannedItems.Clear()
-        _gCurrentOrder = Nothing
+        _items.Clear()
+        CurrentOrder = Nothing
         GridControl2.DataSource = Nothing
 
     End Sub
@@ -116,22 +116,22 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub btnPickBackorderFull_Click(sender As Object, e As EventArgs) Handles btnPickBackorderFull.Click
         Dim _mydialogresult As DialogResult = DialogResult.Yes
-        If _gOrderLoaded = True Then
+        If CurrentOrder IsNot Nothing Then
             ' there is an order open that might be locked, so prompt the user if they want to quit picking it
             _mydialogresult = BigMessageBox.Show("Would you like to process a full BACKORDER for the current order?" & vbNewLine & vbNewLine & "****CLICKING 'YES' WILL ABANDON THE CURRENT PICK BUT WILL ALLOW YOU TO BACKORDER ANY ITEMS NOT YET PICKED!", "Do you want to full BACKORDER the current selected ORDER?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, 0)
             If _mydialogresult = DialogResult.Yes Then
                 ' OK, backorder everything
                 Dim gCoreResponse As CoreResponse = Nothing
-                If _GPData.BackorderPickOrder(_gCurrentOrder, gCoreResponse) = False Then
+                If uoCoreLink.BackorderPickOrder(CurrentOrder, gCoreResponse) = False Then
                     BigMessageBox.Show(gCoreResponse.ErrMsg, "ERROR BACKORDERING", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
                     AppLogger.LogMsgUncond(LogLevel.ErrorMsg, "ERROR BACKORDERING ORDER." & gCoreResponse.ErrMsg)
                 Else
-                    AppLogger.LogMsgUncond(LogLevel.InfoMsg, "FULLY BACKORDERED ORDER #", {_gCurrentOrder.SalesOrder.TranNo, _gCurrentOrder.SalesOrder.CustName})
+                    AppLogger.LogMsgUncond(LogLevel.InfoMsg, "FULLY BACKORDERED ORDER #", {CurrentOrder.SalesOrder.TranNo, CurrentOrder.SalesOrder.CustName})
                 End If
-                LogActivityDetail(New UserActivity(UserActivity.ActivityType.S3_BackorderFullOrder, _currentUser.UserID, _gCurrentOrder.SalesOrder.Formatted_SalesOrderNo, _gCurrentOrder.SalesOrder.CustID))
+                LogActivityDetail(New UserActivity(UserActivity.ActivityType.S3_BackorderFullOrder, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID))
                 ChangeState(RunState.SelectSO)
-                _gScannedItems.Clear()
-                _gCurrentOrder = Nothing
+                _items.Clear()
+                CurrentOrder = Nothing
                 GridControl2.DataSource = Nothing
             End If
         End If
@@ -145,58 +145,58 @@ Partial Public Class frmMain
     ''' backordered hold. Otherwise it is cancelled.
     ''' </summary>
     Private Sub btnPickCancel_Click(sender As Object, e As EventArgs) Handles btnPickCancel.Click, btnCancelScanFirstCart.Click
-        If _gOrderLoaded = True Then
+        If CurrentOrder IsNot Nothing Then
             Dim gPauseInstead As Boolean = False
             If _gPauseOnCancel = True Then
-                AppLogger.LogMsgUncond(LogLevel.InfoMsg, "CANCEL PICK, PAUSING ORDER #", {_gCurrentOrder.SalesOrder.TranNo, _gCurrentOrder.SalesOrder.CustName})
+                AppLogger.LogMsgUncond(LogLevel.InfoMsg, "CANCEL PICK, PAUSING ORDER #", {CurrentOrder.SalesOrder.TranNo, CurrentOrder.SalesOrder.CustName})
                 PauseOrder()
                 Exit Sub
             End If
-            If btnPickPauseOrder.Enabled = False AndAlso gStatusTypeFilter = SalesOrderStatus.Pick_OnHold_Backordered AndAlso _gCurrentState <> RunState.ScanCartToStart Then
-                AppLogger.LogMsgUncond(LogLevel.InfoMsg, "CANCEL PICK, RETURNING BACKORDERED ORDER #", {_gCurrentOrder.SalesOrder.TranNo, _gCurrentOrder.SalesOrder.CustName})
+            If btnPickPauseOrder.Enabled = False AndAlso sosActive = SalesOrderStatus.Pick_OnHold_Backordered AndAlso m_CurrentState <> RunState.ScanCartToStart Then
+                AppLogger.LogMsgUncond(LogLevel.InfoMsg, "CANCEL PICK, RETURNING BACKORDERED ORDER #", {CurrentOrder.SalesOrder.TranNo, CurrentOrder.SalesOrder.CustName})
                 gPauseInstead = True
             End If
             If gPauseInstead = False Then
                 Dim gCoreResponse As CoreResponse = Nothing
                 ' An empty string rather than Nothing is passed when no user is logged in.
-                Dim gUserName As String = If(_currentUser?.UserName, String.Empty)
-                If _GPData.CancelPickOrder(_gCurrentOrder, _gCancelReason, gUserName, gCoreResponse) = False Then
+                Dim gUserName As String = If(ThisUser?.UserName, String.Empty)
+                If uoCoreLink.CancelPickOrder(CurrentOrder, _gCancelReason, gUserName, gCoreResponse) = False Then
                     BigMessageBox.Show(gCoreResponse.ErrMsg, "ERROR CANCELLING PICK", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
                     AppLogger.LogMsgUncond(LogLevel.ErrorMsg, "ERROR CANCELLING ORDER IN SQL." & gCoreResponse.ErrMsg)
                 Else
-                    AppLogger.LogMsgUncond(LogLevel.InfoMsg, "CANCELLED PICK FOR ORDER #", {_gCurrentOrder.SalesOrder.TranNo, _gCurrentOrder.SalesOrder.CustName})
+                    AppLogger.LogMsgUncond(LogLevel.InfoMsg, "CANCELLED PICK FOR ORDER #", {CurrentOrder.SalesOrder.TranNo, CurrentOrder.SalesOrder.CustName})
                 End If
                 ' The activity code depends on whether the shipment was modified before the
                 ' cancel.
-                If _gCurrentOrder.Shipment.HasChanged(ShipmentType.Standard) Then
-                    LogActivityDetail(New UserActivity(UserActivity.ActivityType.S1_CancelPickModified, _currentUser.UserID, _gCurrentOrder.SalesOrder.Formatted_SalesOrderNo, _gCurrentOrder.SalesOrder.CustID))
+                If CurrentOrder.Shipment.HasChanged(ShipmentType.Standard) Then
+                    LogActivityDetail(New UserActivity(UserActivity.ActivityType.S1_CancelPickModified, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID))
                 Else
-                    LogActivityDetail(New UserActivity(UserActivity.ActivityType.S2_CancelPick, _currentUser.UserID, _gCurrentOrder.SalesOrder.Formatted_SalesOrderNo, _gCurrentOrder.SalesOrder.CustID))
+                    LogActivityDetail(New UserActivity(UserActivity.ActivityType.S2_CancelPick, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID))
                 End If
                 ChangeState(RunState.SelectSO)
-                _gCurrentOrder = Nothing
-                _gScannedItems.Clear()
+                CurrentOrder = Nothing
+                _items.Clear()
                 GridControl2.DataSource = Nothing
                 Exit Sub
             End If
             If gPauseInstead = True Then
                 ' This keeps the backordered status rather than PauseOrder's partial-pick status,
                 ' and the activity is logged as a full backorder.
-                _gCurrentOrder.SalesOrder.Status = SalesOrderStatus.Pick_OnHold_Backordered
-                _gCurrentOrder.SalesOrder.Locked = False
-                _gCurrentOrder.SalesOrder.LockedBy = Nothing
-                _gCurrentOrder.SalesOrder.LockedReason = ShipmentStatus.NotSet
+                CurrentOrder.SalesOrder.Status = SalesOrderStatus.Pick_OnHold_Backordered
+                CurrentOrder.SalesOrder.Locked = False
+                CurrentOrder.SalesOrder.LockedBy = Nothing
+                CurrentOrder.SalesOrder.LockedReason = ShipmentStatus.NotSet
                 Dim gCoreResponse As CoreResponse = Nothing
-                If _GPData.PausePickOrder(_gCurrentOrder, gCoreResponse) = False Then
+                If uoCoreLink.PausePickOrder(CurrentOrder, gCoreResponse) = False Then
                     BigMessageBox.Show(gCoreResponse.ErrMsg, "ERROR RETURNING BACKORDER", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
                     AppLogger.LogMsgUncond(LogLevel.ErrorMsg, "ERROR PAUSING ORDER IN SQL." & gCoreResponse.ErrMsg)
                 Else
-                    AppLogger.LogMsgUncond(LogLevel.InfoMsg, "RETURNED BACKORDERED ORDER #", {_gCurrentOrder.SalesOrder.TranNo, _gCurrentOrder.SalesOrder.CustName})
+                    AppLogger.LogMsgUncond(LogLevel.InfoMsg, "RETURNED BACKORDERED ORDER #", {CurrentOrder.SalesOrder.TranNo, CurrentOrder.SalesOrder.CustName})
                 End If
-                LogActivityDetail(New UserActivity(UserActivity.ActivityType.S3_BackorderFullOrder, _currentUser.UserID, _gCurrentOrder.SalesOrder.Formatted_SalesOrderNo, _gCurrentOrder.SalesOrder.CustID))
+                LogActivityDetail(New UserActivity(UserActivity.ActivityType.S3_BackorderFullOrder, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID))
                 ChangeState(RunState.SelectSO)
-                _gScannedItems.Clear()
-                _gCurrentOrder = Nothing
+                _items.Clear()
+                CurrentOrder = Nothing
                 GridControl2.DataSource = Nothing
             End If
         End If
@@ -207,39 +207,39 @@ Partial Public Class frmMain
     ''' ScanCartToStart.
     ''' </summary>
     Private Sub btnPreviewOrder_Click(sender As Object, e As EventArgs) Handles btnPickCancel.Click, btnPreviewOrder.Click
-        If _gCurrentState = RunState.ScanCartToStart Then
+        If m_CurrentState = RunState.ScanCartToStart Then
             'LOAD THE PREVIEW DIALOG
-            Using _previewDialog As New frmPreview(_flgShowCases)
-                AppLogger.LogMsgUncond(LogLevel.InfoMsg, "PREVIEW ORDER: #", {_gCurrentOrder.SalesOrder.TranNo, _gCurrentOrder.SalesOrder.CustName})
+            Using _previewDialog As New frmPreview(PicklistItems)
+                AppLogger.LogMsgUncond(LogLevel.InfoMsg, "PREVIEW ORDER: #", {CurrentOrder.SalesOrder.TranNo, CurrentOrder.SalesOrder.CustName})
                 _previewDialog.ShowDialog()
             End Using
         End If
     End Sub
 
     ''' <summary>
-    ''' Nothing is saved here. The backorder flags ride on _gCurrentOrder until UpdatePickOrder runs
+    ''' Nothing is saved here. The backorder flags ride on CurrentOrder until UpdatePickOrder runs
     ''' on cart confirmation.
     ''' </summary>
     Private Sub btnPickBackorderPartial_Click(sender As Object, e As EventArgs) Handles btnPickBackorderPartial.Click
-        If _gOrderLoaded = True Then
-            AppLogger.LogMsgUncond(LogLevel.InfoMsg, "PARTIALLY BACKORDERED ORDER #", {_gCurrentOrder.SalesOrder.TranNo, _gCurrentOrder.SalesOrder.CustName})
-            _gCurrentOrder.SalesOrder.BackOrdered = True
-            _gCurrentOrder.SalesOrder.BackOrderedBy = _currentUser.UserName
-            _gCurrentOrder.SalesOrder.BackOrderedDate = Date.Now
-            LogActivityDetail(New UserActivity(UserActivity.ActivityType.S4_BackorderPartial, _currentUser.UserID, _gCurrentOrder.SalesOrder.Formatted_SalesOrderNo, _gCurrentOrder.SalesOrder.CustID))
+        If CurrentOrder IsNot Nothing Then
+            AppLogger.LogMsgUncond(LogLevel.InfoMsg, "PARTIALLY BACKORDERED ORDER #", {CurrentOrder.SalesOrder.TranNo, CurrentOrder.SalesOrder.CustName})
+            CurrentOrder.SalesOrder.BackOrdered = True
+            CurrentOrder.SalesOrder.BackOrderedBy = ThisUser.UserName
+            CurrentOrder.SalesOrder.BackOrderedDate = Date.Now
+            LogActivityDetail(New UserActivity(UserActivity.ActivityType.S4_BackorderPartial, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID))
             ChangeState(RunState.VerifyCarts)
         End If
     End Sub
 
     ''' <summary>
-    ''' There is no loaded-order check, so _gCurrentOrder must be set. Clearing the flags undoes an
+    ''' There is no loaded-order check, so CurrentOrder must be set. Clearing the flags undoes an
     ''' earlier partial backorder on the same order.
     ''' </summary>
     Private Sub btnPickComplete_Click(sender As Object, e As EventArgs) Handles btnPickComplete.Click
-        _gCurrentOrder.SalesOrder.BackOrdered = False
-        _gCurrentOrder.SalesOrder.BackOrderedBy = Nothing
-        _gCurrentOrder.SalesOrder.BackOrderedDate = Nothing
-        LogActivityDetail(New UserActivity(UserActivity.ActivityType.S5_PickComplete, _currentUser.UserID, _gCurrentOrder.SalesOrder.Formatted_SalesOrderNo, _gCurrentOrder.SalesOrder.CustID))
+        CurrentOrder.SalesOrder.BackOrdered = False
+        CurrentOrder.SalesOrder.BackOrderedBy = Nothing
+        CurrentOrder.SalesOrder.BackOrderedDate = Nothing
+        LogActivityDetail(New UserActivity(UserActivity.ActivityType.S5_PickComplete, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID))
         ChangeState(RunState.VerifyCarts)
     End Sub
 
@@ -249,11 +249,11 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub btnVerifyCarts_Confirm_Click(sender As Object, e As EventArgs) Handles btnVerifyCarts_Confirm.Click
         Dim gCoreResponse As CoreResponse = Nothing
-        If _GPData.UpdatePickOrder(_gCurrentOrder, gCoreResponse) = False Then
+        If uoCoreLink.UpdatePickOrder(CurrentOrder, gCoreResponse) = False Then
             BigMessageBox.Show(gCoreResponse.ErrMsg, "ERROR BACKORDERING", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
             AppLogger.LogMsgUncond(LogLevel.ErrorMsg, "ERROR CONFIRMING CART." & gCoreResponse.ErrMsg)
         End If
-        LogActivityDetail(New UserActivity(UserActivity.ActivityType.S8_PickCompleteFinal, _currentUser.UserID, _gCurrentOrder.SalesOrder.Formatted_SalesOrderNo, _gCurrentOrder.SalesOrder.CustID))
+        LogActivityDetail(New UserActivity(UserActivity.ActivityType.S8_PickCompleteFinal, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID))
         ChangeState(RunState.SelectSO)
     End Sub
 
@@ -261,7 +261,7 @@ Partial Public Class frmMain
     ''' Only in VerifyCarts. Only the first selected row is used, and -1 means nothing is selected.
     ''' </summary>
     Private Sub gvwCarts_DoubleClick(sender As Object, e As EventArgs) Handles gvwCarts.DoubleClick
-        If _gCurrentState <> RunState.VerifyCarts Then
+        If m_CurrentState <> RunState.VerifyCarts Then
             Exit Sub
         End If
         Dim gView As GridView = sender
@@ -278,16 +278,16 @@ Partial Public Class frmMain
                 Dim gCoreResponse As CoreResponse = Nothing
                 ' The database removal comes first, and the local cart list is only changed when
                 ' it succeeds.
-                If _GPData.RemoveCartFromShipment(_gCart.CartId, gCoreResponse) = False Then
+                If uoCoreLink.RemoveCartFromShipment(_gCart.CartId, gCoreResponse) = False Then
                     BigMessageBox.Show("ERROR REMOVING CART", "Cart NOT Removed!", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
                     Exit Sub
                 End If
 
-                LogActivityDetail(New UserActivity(UserActivity.ActivityType.S7_RemoveCart, _currentUser.UserID, _gCurrentOrder.SalesOrder.Formatted_SalesOrderNo, _gCurrentOrder.SalesOrder.CustID, _gCart.CartId))
-                _gCurrentOrder.CartList.Remove(_gCart)
+                LogActivityDetail(New UserActivity(UserActivity.ActivityType.S7_RemoveCart, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID, _gCart.CartId))
+                CurrentOrder.CartList.Remove(_gCart)
                 gvwCarts.RefreshData()
                 ' Confirmation needs at least one cart left on the pick.
-                btnVerifyCarts_Confirm.Enabled = _gCurrentOrder.CartList.Count <> 0
+                btnVerifyCarts_Confirm.Enabled = CurrentOrder.CartList.Count <> 0
             End If
         End If
     End Sub
@@ -298,7 +298,7 @@ Partial Public Class frmMain
     ''' </summary>
     Private Function LogActivityDetail(activity As UserActivity) As Boolean
         Dim gCoreResponse As CoreResponse = Nothing
-        _GPData.LogUserActivity(activity, gCoreResponse)
+        uoCoreLink.LogUserActivity(activity, gCoreResponse)
         If gCoreResponse.ErrMsg.Contains("OPEN SHIPMENT FOUND: ") Then
             _restartHit = True
         Else
@@ -312,19 +312,19 @@ Partial Public Class frmMain
     End Function
 
     ''' <summary>
-    ''' The user is set on _GPData before logging so the login activity can be recorded. If logging
+    ''' The user is set on uoCoreLink before logging so the login activity can be recorded. If logging
     ''' fails, both are rolled back and the state stays on login.
     ''' </summary>
     Private Sub UserLogin1_UserLoginAttempted(sender As Control, success As Boolean) Handles UserLogin1.UserLoginAttempted
-        If _gCurrentState <> RunState.UserLogin Then
+        If m_CurrentState <> RunState.UserLogin Then
             Exit Sub
         End If
         If success = True Then
-            _currentUser = UserLogin1.SelectedUser
-            _GPData.UsrRecord = _currentUser
+            ThisUser = UserLogin1.SelectedUser
+            uoCoreLink.UsrRecord = ThisUser
             If LogActivityDetail(New UserActivity(UserActivity.ActivityType.U1_Login, UserLogin1.SelectedUser.UserID)) = False Then
-                _currentUser = Nothing
-                _GPData.UsrRecord = Nothing
+                ThisUser = Nothing
+                uoCoreLink.UsrRecord = Nothing
                 Exit Sub
             End If
             UpdateUserStatus()
@@ -345,13 +345,13 @@ Partial Public Class frmMain
             'DO NOT REFRESH USERS
             Exit Sub
         End If
-        If _gCurrentState <> RunState.UserLogin Then
+        If m_CurrentState <> RunState.UserLogin Then
             Exit Sub 'ignore this routine due to incorrect state / state conflict
         End If
-        If gUserList_local Is Nothing = False Then
-            gUserList_local.Clear()
+        If userList Is Nothing = False Then
+            userList.Clear()
         End If
-        _currentUser = Nothing
+        ThisUser = Nothing
         UpdateUserStatus()
         UserLogin1.SetUserList(Nothing)
 
@@ -359,28 +359,28 @@ Partial Public Class frmMain
         Thread.Sleep(500)  'wait for purge before filling the list again
         Dim gRangeResponse As UserListResponse = Nothing
 
-        If _GPData.IsConnected = True AndAlso _GPData.GetUsers(gRangeResponse) = True Then
+        If uoCoreLink.IsConnected = True AndAlso uoCoreLink.GetUsers(gRangeResponse) = True Then
             'THE BELOW AFFECTS BOTH THE LOGIN USER LIST AND THE LOCAL USERLIST COPY
-            gUserList_local.AddRange(gRangeResponse.UserList)
+            userList.AddRange(gRangeResponse.UserList)
             UserLogin1.SetUserList(gRangeResponse.UserList)
         End If
-        ' A user still held in _GPData.UsrRecord is logged straight back in and moved on to order
+        ' A user still held in uoCoreLink.UsrRecord is logged straight back in and moved on to order
         ' type selection.
-        If _GPData.UsrRecord Is Nothing = False And _gCurrentState = RunState.UserLogin Then
-            _currentUser = _GPData.UsrRecord
-            LogActivityDetail(New UserActivity(UserActivity.ActivityType.U1_Login, _GPData.UsrRecord.UserID))
+        If uoCoreLink.UsrRecord Is Nothing = False And m_CurrentState = RunState.UserLogin Then
+            ThisUser = uoCoreLink.UsrRecord
+            LogActivityDetail(New UserActivity(UserActivity.ActivityType.U1_Login, uoCoreLink.UsrRecord.UserID))
             UpdateUserStatus()
             ChangeState(RunState.SelectOrderType)
         End If
     End Sub
 
     Private Sub UpdateUserStatus()
-        If _currentUser Is Nothing Then
+        If ThisUser Is Nothing Then
             bsiUser.Caption = "Login Required"
             bsiUser.ItemAppearance.Normal.ForeColor = Color.Black
             bsiUser.ItemAppearance.Normal.BackColor = Color.Yellow
         Else
-            bsiUser.Caption = "Validated User: " & _currentUser.UserName
+            bsiUser.Caption = "Validated User: " & ThisUser.UserName
             bsiUser.ItemAppearance.Normal.ForeColor = Color.White
             bsiUser.ItemAppearance.Normal.BackColor = Color.Green
         End If
@@ -391,8 +391,8 @@ Partial Public Class frmMain
     ''' returning to login.
     ''' </summary>
     Private Sub btnOrderTypeLogOut_Click(sender As Object, e As EventArgs) Handles btnOrderTypeLogOut.Click
-        If _currentUser Is Nothing = False Then
-            LogActivityDetail(New UserActivity(UserActivity.ActivityType.U2_LogOut, _currentUser.UserID))
+        If ThisUser Is Nothing = False Then
+            LogActivityDetail(New UserActivity(UserActivity.ActivityType.U2_LogOut, ThisUser.UserID))
         End If
         If _restartHit = True Then
             Me.Close()
@@ -400,13 +400,13 @@ Partial Public Class frmMain
         End If
         ' This is cleared before going back to login, or RefreshUserList would log the same user
         ' back in.
-        _GPData.UsrRecord = Nothing
+        uoCoreLink.UsrRecord = Nothing
         ChangeState(RunState.UserLogin)
     End Sub
 
     Private Sub SimpleButton1_Click(sender As Object, e As EventArgs) Handles SimpleButton1.Click
         ' Nothing shown resets this, so the user list stays frozen from here on.
-        _PalletsEnabled = True 'Toggle forever
+        _RememberUserId = True 'Toggle forever
         ChangeState(RunState.UserLogin)
     End Sub
 
@@ -416,21 +416,21 @@ Partial Public Class frmMain
 
     Private Sub btnOrderTypeStandard_Click(sender As Object, e As EventArgs) Handles btnOrderTypeStandard.Click
         ' Standard orders filter on FirstPriority.
-        gOrderTypeFilter = SageShipPriority.FirstPriority
+        sspActive = SageShipPriority.FirstPriority
         ChangeState(RunState.SelectOrderStatus)
     End Sub
 
     Private Sub btnOrderTypeCustom_Click(sender As Object, e As EventArgs) Handles btnOrderTypeCustom.Click
         ' Custom orders filter on SecondPriority.
-        gOrderTypeFilter = SageShipPriority.SecondPriority
+        sspActive = SageShipPriority.SecondPriority
         ChangeState(RunState.SelectOrderStatus)
     End Sub
 
     Private Sub UpdateBarcodeStatus()
         Dim gFound As Boolean = False
         ' With no barcode engine, the status shows as not connected.
-        If _GPBarcodeEng IsNot Nothing Then
-            gFound = _GPBarcodeEng.NumberOfConnectedScanners > 0
+        If _barEngine IsNot Nothing Then
+            gFound = _barEngine.NumberOfConnectedScanners > 0
         End If
         Dim gCaption As String = String.Format("BARCODE SCANNER STATUS ({0})", If(gFound = True,
                                                                                "CONNECTED",

@@ -58,13 +58,13 @@ Partial Public Class frmMain
         ' Only during ReviewComments does leaving the comments tab advance the workflow. In any
         ' other state the notes were opened on the side, so the tab returns to the current state's
         ' page without a state change.
-        If _currentState = RunState.ReviewComments Then
+        If m_CurrentState = RunState.ReviewComments Then
 
             ChangeState(RunState.ScanCartToStart)
 
         Else
 
-            Me.XtraTabControl1.SelectedTabPage = GetTabControlPageForState(_currentState)
+            Me.XtraTabControl1.SelectedTabPage = GetTabControlPageForState(m_CurrentState)
 
         End If
 
@@ -73,7 +73,7 @@ Partial Public Class frmMain
     Private Sub btnPDFViewerBACK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPDFViewerBACK.Click
 
         ' Leaving the PDF never changes state. It just restores the current state's page.
-        Me.XtraTabControl1.SelectedTabPage = GetTabControlPageForState(_currentState)
+        Me.XtraTabControl1.SelectedTabPage = GetTabControlPageForState(m_CurrentState)
 
     End Sub
 
@@ -105,7 +105,7 @@ Partial Public Class frmMain
     Private Sub btnOrderTypeALL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOrderTypeALL.Click
 
         ' Nothing resets the priority to its type's default, which is how ALL clears the filter.
-        _selectedOrderSageShipPriority = Nothing
+        sspActive = Nothing
 
         ChangeState(RunState.SelectOrderStatus)
 
@@ -117,27 +117,27 @@ Partial Public Class frmMain
 
     Private Sub btnOrderStatusALL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOrderStatusALL.Click
         ' The ALL choice is stored as the raw value 255 rather than a named SalesOrderStatus.
-        _selectedSalesOrderStatus = 255
+        sosActive = 255
         ChangeState(RunState.SelectSO)
     End Sub
 
     Private Sub btnOrderStatusNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOrderStatusNew.Click
-        _selectedSalesOrderStatus = SalesOrderStatus.Released
+        sosActive = SalesOrderStatus.Released
         ChangeState(RunState.SelectSO)
     End Sub
 
     Private Sub btnOrderStatusBackOrdered_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOrderStatusBackOrdered.Click
-        _selectedSalesOrderStatus = SalesOrderStatus.BackOrdered
+        sosActive = SalesOrderStatus.BackOrdered
         ChangeState(RunState.SelectSO)
     End Sub
 
     Private Sub btnOrderStatusBackOrderedReadyToPick_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOrderStatusBackOrderedReadyToPick.Click
-        _selectedSalesOrderStatus = SalesOrderStatus.Backordered_ReadyToPick
+        sosActive = SalesOrderStatus.Backordered_ReadyToPick
         ChangeState(RunState.SelectSO)
     End Sub
 
     Private Sub btnOrderStatusPaused_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOrderStatusPaused.Click
-        _selectedSalesOrderStatus = SalesOrderStatus.Paused
+        sosActive = SalesOrderStatus.Paused
         ChangeState(RunState.SelectSO)
     End Sub
 

@@ -110,7 +110,7 @@ Partial Public Class frmMain
     Private mainFormReady As Boolean
     Private mainFormState As String
     Private ignoreValueChanged As Boolean
-    Private userList As List(Of UserRecord)
+    Private userList As New List(Of UserRecord)
     Private currentUser As UserRecord
 
     Private currentPickOrder As GalaxyOrder
@@ -141,6 +141,30 @@ Partial Public Class frmMain
     Private VerifyCartsModel As List(Of GalaxyShipmentItem)
 
     Private CartsToDisplay As List(Of GalaxyShipmentItem)
+
+    ''' <summary>
+    ''' The cart or carts that picked items are added to: the scanned cart, or the shipment's cart
+    ''' string when a cart already on it is scanned.
+    ''' </summary>
+    Private PickOrder_CartList As String
+    Private ItemLastScanWasUPC As String
+    Private ResetPickLocations As Boolean
+    Private ItemsAlreadyPicked As New List(Of String)
+    ''' <summary>
+    ''' The lines of the order being picked, as they came from the core.
+    ''' </summary>
+    Private PicklistItems As List(Of GalaxyShipmentItem)
+    Private wpickstagedSO As Boolean
+    Private PickWithSubstitutions As Boolean
+    Private _gPauseOnCancel As Boolean
+    Private _gCancelReason As String
+    Private _restartHit As Boolean
+    Private _PalletsEnabled As Boolean
+    ''' <summary>
+    ''' This station has no break timer, so picking always counts as running and an order is never
+    ''' held as on break.
+    ''' </summary>
+    Private _gPickTimerRunning As Boolean = True
 
 #End Region
 
