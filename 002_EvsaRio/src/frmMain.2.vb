@@ -20,7 +20,10 @@ Partial Public Class frmMain
     Private _barEngine As BarcodeEngine
     Private _currentScanner As scanner
     Private uoCoreLink As CoreClientControl
-    Private _keyboardAllowScan As Boolean
+    ''' <summary>
+    ''' Starts open: Mono under Xvfb sends no WM_ACTIVATEAPP, so the gate would never open there.
+    ''' </summary>
+    Private _keyboardAllowScan As Boolean = True
 
     Private _qbsOUSimple As List(Of String)
 
@@ -76,8 +79,7 @@ Partial Public Class frmMain
     ''' already active stays blocked until the next activation message.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef msg As System.Windows.Forms.Message)
-        ' Mono under Xvfb sends no WM_ACTIVATEAPP (28); WM_SHOWWINDOW (24) carries the same 0 or 1.
-        If msg.Msg = 28 OrElse msg.Msg = 24 Then
+        If msg.Msg = 28 Then
             ' A WParam of 0 clears the gate and 1 sets it. Any other value leaves it unchanged.
             If msg.WParam.ToInt64() = 0 Then 'cursor away
                 If Not _barEngine Is Nothing AndAlso Not _currentScanner Is Nothing Then
