@@ -131,6 +131,12 @@ Friend Class Station
         End Get
     End Property
 
+    Friend ReadOnly Property Engine As RenleTro.Zebra.BarcodeEngine.BarcodeEngine
+        Get
+            Return GetType(EvsaRio.frmMain).GetField("_barEngine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form)
+        End Get
+    End Property
+
     ''' <summary>From the pairing page: scans the CONTINUE code, chooses the user and types the PIN.</summary>
     Friend Sub LogIn(user As String, pin As String)
         Assert.True(OnPage(Form.tabBarcode))

@@ -143,7 +143,7 @@ Public Class StationTests
             Dim form = station.Form
             Assert.True(station.OnPage(form.tabBarcode))
             Dim core = station.Core
-            Dim engine As RenleTro.Zebra.BarcodeEngine.BarcodeEngine = GetType(EvsaRio.frmMain).GetField("_barEngine", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form)
+            Dim engine = station.Engine
             form.Button3.PerformClick()
             Assert.True(form.IsDisposed OrElse Not form.Visible)
             Assert.Equal(0, engine.NumberOfConnectedScanners)
