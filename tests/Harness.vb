@@ -18,6 +18,12 @@ Friend Class Responder
     ''' <summary>Each message box shown, as its caption, ": " and its text.</summary>
     Friend ReadOnly Messages As New List(Of String)
 
+    Shared Sub New()
+        ' Mono's Windows Forms now and then throws inside its own layout code while a window is
+        ' created; unhandled, that would close every open form. The error is shown, not raised.
+        AddHandler Application.ThreadException, Sub(sender, e) Console.WriteLine("Windows Forms error: " & e.Exception.Message)
+    End Sub
+
     Friend Sub New()
         _timer.Start()
     End Sub
