@@ -48,6 +48,25 @@ Public Class PickTests
         Return String.Join(",", {form.btnPickBackorderFull, form.btnPickBackorderPartial, form.btnPickComplete, form.btnPickPauseOrder, form.btnPickCancel}.Where(Function(b) b.Enabled).Select(Function(b) b.Name.Substring(7)))
     End Function
 
+    Private Shared Function CartShipKey(station As Station, cartId As String) As Integer
+        Dim response As CartResponse = Nothing
+        station.Core.LookupCartbyCartId(cartId, response)
+        Return response.Cart.ShipKey
+    End Function
+
+    ''' <summary>A station whose user Ben has selected SO-1 and started on CART-01-A.</summary>
+    Private Shared Function OnPickList() As Station
+        Dim station As New Station
+        Try
+            Assert.True(SelectOrder(station))
+            Assert.True(StartOnCart(station, "CART-01-A"))
+            Return station
+        Catch
+            station.Dispose()
+            Throw
+        End Try
+    End Function
+
     Private Shared Function CoreOrder(station As Station, tranNo As String) As GalaxySalesOrder
         Dim response As SalesOrderListResponse = Nothing
         station.Core.GetOpenSalesOrdersToPick(0, 255, response)
@@ -141,9 +160,7 @@ Public Class PickTests
             station.Scan("CART-09-B")
             Assert.True(station.OnPage(form.tabPickOrder))
             Assert.Equal("CART-09-B", form.lblPickOrder_Carts.Text)
-            Dim response As CartResponse = Nothing
-            station.Core.LookupCartbyCartId("CART-09-B", response)
-            Assert.Equal(1, response.Cart.ShipKey)
+            Assert.Equal(1, CartShipKey(station, "CART-09-B"))
         End Using
     End Sub
 
@@ -188,27 +205,20 @@ Public Class PickTests
 
     <Fact>
     Public Sub CartScannedOnThePickListIsAddedOrAfterYesRemoved()
-        Using station As New Station
+        Using station = OnPickList()
             Dim form = station.Form
-            Assert.True(SelectOrder(station))
-            Assert.True(StartOnCart(station, "CART-01-A"))
             station.Scan("CART-02-A")
             Assert.True(WaitFor(Function() form.lblPickOrder_Carts.Text = "CART-01-A, CART-02-A"))
             station.Reply(DialogResult.Yes)
             station.Scan("CART-01-A")
             Assert.True(WaitFor(Function() form.lblPickOrder_Carts.Text = "CART-02-A"))
-            Dim response As CartResponse = Nothing
-            station.Core.LookupCartbyCartId("CART-01-A", response)
-            Assert.Equal(0, response.Cart.ShipKey)
+            Assert.Equal(0, CartShipKey(station, "CART-01-A"))
         End Using
     End Sub
 
     <Fact>
     Public Sub DoubleClickPicksTheKeypadQuantityFromTheScannedSlot()
-        Using station As New Station
-            Dim form = station.Form
-            Assert.True(SelectOrder(station))
-            Assert.True(StartOnCart(station, "CART-01-A"))
+        Using station = OnPickList()
             Pick(station, 0, 5, "S-1")
             Assert.Equal(5, Line(station, 0).QtyPicked)
             Assert.Equal("S-1", Line(station, 0).PickedFromSlotLocation)
@@ -221,10 +231,7 @@ Public Class PickTests
 
     <Fact>
     Public Sub KeypadQuantityAboveTheOpenQuantityIsRefused()
-        Using station As New Station
-            Dim form = station.Form
-            Assert.True(SelectOrder(station))
-            Assert.True(StartOnCart(station, "CART-01-A"))
+        Using station = OnPickList()
             Pick(station, 1, 5)
             Assert.Equal("Quantity Error: The selected quantity (5) is greater than the number of cases required (4)", station.Messages.Single())
             Assert.Equal(0, Line(station, 1).QtyPicked)
@@ -233,10 +240,7 @@ Public Class PickTests
 
     <Fact>
     Public Sub FailedAddRestoresTheRow()
-        Using station As New Station
-            Dim form = station.Form
-            Assert.True(SelectOrder(station))
-            Assert.True(StartOnCart(station, "CART-01-A"))
+        Using station = OnPickList()
             Pick(station, 1, 1, "S-4")
             Assert.Equal(1, Line(station, 1).QtyPicked)
             station.Reply(DialogResult.No)
@@ -249,10 +253,8 @@ Public Class PickTests
 
     <Fact>
     Public Sub NavigatorRemoveNeedsAManagerOverride()
-        Using station As New Station
+        Using station = OnPickList()
             Dim form = station.Form
-            Assert.True(SelectOrder(station))
-            Assert.True(StartOnCart(station, "CART-01-A"))
             station.Override("3333")
             form.GridControl2.EmbeddedNavigator.Buttons.Remove.PerformClick()
             Assert.Contains("Operation Failed: Manager Override was not approved", station.Messages)
@@ -265,10 +267,8 @@ Public Class PickTests
 
     <Fact>
     Public Sub PauseAndFullBackorderReturnTheOrderToTheListUnderTheirStatus()
-        Using station As New Station
+        Using station = OnPickList()
             Dim form = station.Form
-            Assert.True(SelectOrder(station))
-            Assert.True(StartOnCart(station, "CART-01-A"))
             Pick(station, 1, 4, "S-3")
             form.btnProcessPick.PerformClick()
             Assert.Equal("BackorderFull,BackorderPartial,PauseOrder,Cancel", EnabledButtons(form))
@@ -294,28 +294,22 @@ Public Class PickTests
 
     <Fact>
     Public Sub CancelUnlocksTheOrderAndFreesItsCart()
-        Using station As New Station
+        Using station = OnPickList()
             Dim form = station.Form
-            Assert.True(SelectOrder(station))
-            Assert.True(StartOnCart(station, "CART-01-A"))
             form.btnProcessPick.PerformClick()
             Assert.Equal("BackorderFull,Cancel", EnabledButtons(form))
             form.btnPickCancel.PerformClick()
             Assert.True(station.OnPage(form.tabSelectSO))
             Assert.False(CoreOrder(station, "SO-1").Locked)
             Assert.Equal(SalesOrderStatus.Released, CoreOrder(station, "SO-1").Status)
-            Dim response As CartResponse = Nothing
-            station.Core.LookupCartbyCartId("CART-01-A", response)
-            Assert.Equal(0, response.Cart.ShipKey)
+            Assert.Equal(0, CartShipKey(station, "CART-01-A"))
         End Using
     End Sub
 
     <Fact>
     Public Sub VerifiedCartsAreConfirmedAndTheOrderLeavesTheList()
-        Using station As New Station
+        Using station = OnPickList()
             Dim form = station.Form
-            Assert.True(SelectOrder(station))
-            Assert.True(StartOnCart(station, "CART-01-A"))
             Pick(station, 0, 6, "S-1")
             Pick(station, 1, 4, "S-3")
             form.btnProcessPick.PerformClick()
@@ -336,10 +330,8 @@ Public Class PickTests
 
     <Fact>
     Public Sub RemovingTheLastCartDisablesConfirm()
-        Using station As New Station
+        Using station = OnPickList()
             Dim form = station.Form
-            Assert.True(SelectOrder(station))
-            Assert.True(StartOnCart(station, "CART-01-A"))
             Pick(station, 1, 1, "S-3")
             form.btnProcessPick.PerformClick()
             form.btnPickBackorderPartial.PerformClick()

@@ -21,19 +21,7 @@ Public Class NumberPad
 
     Public Sub New()
         Font = New Font("Tahoma", 24.0!, FontStyle.Bold)
-        Dim keys As New TableLayoutPanel With {.Dock = DockStyle.Fill, .ColumnCount = 3, .RowCount = 5}
-        For i As Integer = 0 To 2
-            keys.ColumnStyles.Add(New ColumnStyle(SizeType.Percent, 33.3!))
-        Next
-        For i As Integer = 0 To 4
-            keys.RowStyles.Add(New RowStyle(SizeType.Percent, 20.0!))
-        Next
-        For Each key In {"7", "8", "9", "4", "5", "6", "1", "2", "3", "-", "0", ".", "<"}
-            Dim button As New Button With {.Text = key, .Dock = DockStyle.Fill}
-            AddHandler button.Click, AddressOf Key_Click
-            keys.Controls.Add(button)
-        Next
-        Controls.Add(keys)
+        Controls.Add(PinPad.KeyTable({"7", "8", "9", "4", "5", "6", "1", "2", "3", "-", "0", ".", "<"}, AddressOf Key_Click))
         Controls.Add(lblData)
     End Sub
 

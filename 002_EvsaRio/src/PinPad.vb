@@ -24,21 +24,29 @@ Public Class PinPad
 
     Public Sub New()
         Font = New Font("Tahoma", 20.25!, FontStyle.Bold)
-        Dim keys As New TableLayoutPanel With {.Dock = DockStyle.Fill, .ColumnCount = 3, .RowCount = 4}
-        For i As Integer = 0 To 2
-            keys.ColumnStyles.Add(New ColumnStyle(SizeType.Percent, 33.3!))
-        Next
-        For i As Integer = 0 To 3
-            keys.RowStyles.Add(New RowStyle(SizeType.Percent, 25.0!))
-        Next
-        For Each key In {"1", "2", "3", "4", "5", "6", "7", "8", "9", "Clear", "0", "Enter"}
-            Dim button As New Button With {.Text = key, .Dock = DockStyle.Fill}
-            AddHandler button.Click, AddressOf Key_Click
-            keys.Controls.Add(button)
-        Next
-        Controls.Add(keys)
+        Controls.Add(KeyTable({"1", "2", "3", "4", "5", "6", "7", "8", "9", "Clear", "0", "Enter"}, AddressOf Key_Click))
         Controls.Add(lblPin)
     End Sub
+
+    ''' <summary>
+    ''' Three columns of equal keys that fill the pad, row by row in the order given.
+    ''' </summary>
+    Friend Shared Function KeyTable(keys As String(), click As EventHandler) As TableLayoutPanel
+        Dim rows As Integer = (keys.Length + 2) \ 3
+        Dim table As New TableLayoutPanel With {.Dock = DockStyle.Fill, .ColumnCount = 3, .RowCount = rows}
+        For i As Integer = 0 To 2
+            table.ColumnStyles.Add(New ColumnStyle(SizeType.Percent, 100.0! / 3))
+        Next
+        For i As Integer = 1 To rows
+            table.RowStyles.Add(New RowStyle(SizeType.Percent, 100.0! / rows))
+        Next
+        For Each key In keys
+            Dim button As New Button With {.Text = key, .Dock = DockStyle.Fill}
+            AddHandler button.Click, click
+            table.Controls.Add(button)
+        Next
+        Return table
+    End Function
 
     Private Sub Key_Click(sender As Object, e As EventArgs)
         Select Case DirectCast(sender, Button).Text
