@@ -13,10 +13,15 @@ Public Class PickTests
         Return station.OnPage(form.tabComments)
     End Function
 
+    ''' <summary>Continues from the comments to the first-cart page.</summary>
+    Private Shared Function ToFirstCart(station As Station) As Boolean
+        station.Form.btnCommentsBack.PerformClick()
+        Return station.OnPage(station.Form.tabScanFirstCart)
+    End Function
+
     ''' <summary>Continues from the comments and starts on a cart.</summary>
     Private Shared Function StartOnCart(station As Station, cart As String) As Boolean
-        station.Form.btnCommentsBack.PerformClick()
-        Assert.True(station.OnPage(station.Form.tabScanFirstCart))
+        Assert.True(ToFirstCart(station))
         station.Scan(cart)
         Return station.OnPage(station.Form.tabPickOrder)
     End Function
@@ -153,8 +158,7 @@ Public Class PickTests
         Using station As New Station
             Dim form = station.Form
             Assert.True(SelectOrder(station))
-            form.btnCommentsBack.PerformClick()
-            Assert.True(station.OnPage(form.tabScanFirstCart))
+            Assert.True(ToFirstCart(station))
             station.Reply(DialogResult.Yes)
             station.Override("1111")
             station.Scan("CART-09-B")
@@ -171,8 +175,7 @@ Public Class PickTests
             Dim response As CoreResponse = Nothing
             station.Core.AssignCarttoShipment("CART-02-A", 1, response)
             Assert.True(SelectOrder(station))
-            form.btnCommentsBack.PerformClick()
-            Assert.True(station.OnPage(form.tabScanFirstCart))
+            Assert.True(ToFirstCart(station))
             station.Scan("CART-77-Z")
             Assert.True(WaitFor(Function() station.Messages.Count = 1))
             Assert.Same(form.tabScanFirstCart, form.XtraTabControl1.SelectedTabPage)
@@ -189,8 +192,7 @@ Public Class PickTests
         Using station As New Station
             Dim form = station.Form
             Assert.True(SelectOrder(station))
-            form.btnCommentsBack.PerformClick()
-            Assert.True(station.OnPage(form.tabScanFirstCart))
+            Assert.True(ToFirstCart(station))
             Dim rows As New List(Of String)
             station.Answer(Of EvsaRio.frmPreview)(
                 Function(preview)
