@@ -215,6 +215,11 @@ Public Class PickTests
             station.Scan("CART-01-A")
             Assert.True(WaitFor(Function() form.lblPickOrder_Carts.Text = "CART-02-A"))
             Assert.Equal(0, CartShipKey(station, "CART-01-A"))
+            Pick(station, 0, 5, "S-1")
+            Assert.Equal(5, Line(station, 0).QtyPicked)
+            Dim available As IMSQtyResponse = Nothing
+            station.Core.CheckAvailableIMSQty(Line(station, 0), available)
+            Assert.Equal(8 - 5, available.AvailableQty)
         End Using
     End Sub
 

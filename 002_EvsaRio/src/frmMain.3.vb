@@ -119,7 +119,7 @@ Partial Public Class frmMain
                                             CurrentOrder.CartList.Remove(cartResponse.Cart)
                                             Me.lblPickOrder_Carts.Text = CurrentOrder.GetCartString()
                                             AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(12432) & scanData & ProtectedStrings.GetString(13584))
-                                            Me.PickOrder_CartList = scanData
+                                            Me.PickOrder_CartList = CurrentOrder.GetCartString()
                                         End If
 
                                     End If
