@@ -7,23 +7,30 @@ Imports RenleTro.Utility
 Public Class DialogTests
 
     Private Shared Function User(name As String, pin As String, adminLevel As Integer) As UserRecord
-        Return New UserRecord With {.UserName = name, .UserPin = Security.EncryptStringHMACSHA256AsBase64(pin, "YOUR-PIN-HASH-KEY"), .AdminLevel = adminLevel}
+        Return New UserRecord With {.UserName = name, .UserPin = Security.EncryptStringHMACSHA256AsBase64(pin, EvsaRio.App.Configuration.PinHashKey), .AdminLevel = adminLevel}
     End Function
 
     <Fact>
     Public Sub ManagerOverrideApprovesOnlyAManagersPinAtTheLevelAsked()
-        Dim users As New List(Of UserRecord) From {User("Ben", "2222", 1), User("Anna", "1111", 2)}
-        Using responder As New Responder, dialog As New EvsaRio.frmMgrOverride(users, 2)
-            dialog.Show()
-            PressKeys(dialog.PinPad1, PinKeys("9999"))
-            Assert.False(dialog.mgrApproved)
-            PressKeys(dialog.PinPad1, PinKeys("2222"))
-            Assert.False(dialog.mgrApproved)
-            Assert.True(dialog.Visible)
-            PressKeys(dialog.PinPad1, PinKeys("1111"))
-            Assert.True(dialog.mgrApproved)
-            Assert.True(dialog.IsDisposed OrElse Not dialog.Visible)
-        End Using
+        ' The PINs are hashed under the key that the settings give.
+        Dim defaultKey = EvsaRio.App.Configuration.PinHashKey
+        EvsaRio.App.Configuration.PinHashKey = "SITE-KEY"
+        Try
+            Dim users As New List(Of UserRecord) From {User("Ben", "2222", 1), User("Anna", "1111", 2)}
+            Using responder As New Responder, dialog As New EvsaRio.frmMgrOverride(users, 2)
+                dialog.Show()
+                PressKeys(dialog.PinPad1, PinKeys("9999"))
+                Assert.False(dialog.mgrApproved)
+                PressKeys(dialog.PinPad1, PinKeys("2222"))
+                Assert.False(dialog.mgrApproved)
+                Assert.True(dialog.Visible)
+                PressKeys(dialog.PinPad1, PinKeys("1111"))
+                Assert.True(dialog.mgrApproved)
+                Assert.True(dialog.IsDisposed OrElse Not dialog.Visible)
+            End Using
+        Finally
+            EvsaRio.App.Configuration.PinHashKey = defaultKey
+        End Try
     End Sub
 
     <Fact>

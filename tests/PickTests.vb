@@ -280,6 +280,13 @@ Public Class PickTests
             form.btnProcessPick.PerformClick()
             Assert.Equal("BackorderFull,BackorderPartial,PauseOrder,Cancel", EnabledButtons(form))
             Assert.StartsWith("Current Order: SO-1   North  Ship Via: UPS", form.lblProcessStatus.Text)
+            ' The core link drops and comes back; the order being picked keeps its page.
+            Dim data = File.ReadAllText(station.DataFile)
+            File.Delete(station.DataFile)
+            Assert.True(WaitFor(Function() form.bsiCoreStatus.Caption = "Core: Disconncted"))
+            File.WriteAllText(station.DataFile, data)
+            Assert.True(WaitFor(Function() form.bsiCoreStatus.Caption = "Core: Connected"))
+            Assert.Same(form.tabProcessPick, form.XtraTabControl1.SelectedTabPage)
             form.btnPickPauseOrder.PerformClick()
             Assert.True(station.OnPage(form.tabSelectSO))
             Assert.Equal(SalesOrderStatus.Paused, CoreOrder(station, "SO-1").Status)
@@ -296,6 +303,18 @@ Public Class PickTests
             form.btnPickBackorderFull.PerformClick()
             Assert.True(station.OnPage(form.tabSelectSO))
             Assert.Equal(SalesOrderStatus.BackOrdered, CoreOrder(station, "SO-1").Status)
+
+            ' A pause that the core does not take is told.
+            form.btnSelectSOBack.PerformClick()
+            form.btnOrderTypeStandard.PerformClick()
+            form.btnOrderStatusBackOrdered.PerformClick()
+            form.gvwOpenSalesOrders.DoubleClickRow(form.gvwOpenSalesOrders.LocateByValue(0, form.GridColumn1, "SO-1"))
+            Assert.True(StartOnCart(station, "CART-01-A"))
+            form.btnProcessPick.PerformClick()
+            File.Delete(station.DataFile)
+            Assert.True(WaitFor(Function() form.bsiCoreStatus.Caption = "Core: Disconncted"))
+            form.btnPickPauseOrder.PerformClick()
+            Assert.StartsWith("ERROR PAUSING PICK: The station is not connected", station.Messages.Last())
         End Using
     End Sub
 

@@ -8,6 +8,7 @@ Public Class AppConfig
     Const default_AppSuspended As Boolean = False
     Const default_BarcodeComPort As String = "COM3"
     Const default_CoreEndPointName As String = "netTcp_Core"
+    Const default_PinHashKey As String = "YOUR-PIN-HASH-KEY"
 
     Const default_WorkInstructionsPath As String = "K:\MELLELIO POs for CUSTOMS\ACTIVE"
     Const alternate_WorkInstructionsPath As String = "\\dc1.example\Company\MELLELIO POs for CUSTOMS\ACTIVE"
@@ -22,12 +23,17 @@ Public Class AppConfig
     Public Property WorkInstructionsPath As String
 
     ''' <summary>
+    ''' The key of the HMAC under which the core holds the users' PINs.
+    ''' </summary>
+    Public Property PinHashKey As String
+
+    ''' <summary>
     ''' True stops picks and order selection at this station.
     ''' </summary>
     Public Property AppSuspended As Boolean
 
     ''' <summary>
-    ''' Resets all five settings to their built-in defaults; a new setting needs its default added
+    ''' Resets all six settings to their built-in defaults; a new setting needs its default added
     ''' here too.
     ''' </summary>
     Public Sub SetDefaults()
@@ -36,6 +42,7 @@ Public Class AppConfig
         WorkInstructionsPath = default_WorkInstructionsPath
         VerboseLoggingEnabled = default_VerboseLoggingEnabled
         AppSuspended = default_AppSuspended
+        PinHashKey = default_PinHashKey
     End Sub
 
     Public Sub New()

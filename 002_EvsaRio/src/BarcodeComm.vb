@@ -100,7 +100,7 @@ Public Class BarcodeComm
 
 
     Public Sub Connect()
-        OpenSerialPort(mPortName, mBaudRate, System.IO.Ports.Parity.None, 8, System.IO.Ports.StopBits.One)
+        OpenSerialPort(mPortName, mBaudRate, mParity, mDataBits, mStopBits)
     End Sub
 
     Public Sub Connect(PortName As String)
@@ -115,6 +115,11 @@ Public Class BarcodeComm
     End Sub
 
     Public Sub Connect(PortName As String, BaudRate As Integer, Parity As System.IO.Ports.Parity, DataBits As Integer, StopBits As System.IO.Ports.StopBits, HandShaking As System.IO.Ports.Handshake)
+        mBaudRate = BaudRate
+        mParity = Parity
+        mDataBits = DataBits
+        mStopBits = StopBits
+        mHandShake = HandShaking
         Connect(PortName)
     End Sub
 
@@ -185,7 +190,7 @@ Public Class BarcodeComm
         End SyncLock
 
         ' Raised outside the lock, so handlers never run while mLockObj is held.
-        RaiseEvent RxBarcode(Me, mLastBarcodeScan)
+        RaiseEvent RxBarcode(Me, Line)
     End Sub
 
 End Class

@@ -24,8 +24,8 @@ Partial Public Class Form1
                 cmd.CommandText = Viewgl_TBO(19)
                 Dim param As SqlParameter = cmd.Parameters.AddWithValue(Viewgl_TBO(20), soKey)
                 Using reader As SqlDataReader = cmd.ExecuteReader()
-                    ' Created only once the reader is open, so a failure inside the loop returns
-                    ' the lines read up to that point, not Nothing.
+                    ' Created only once the reader is open. A failure inside the loop sets it back
+                    ' to Nothing in the catch, so a partial list is never returned.
                     result = New List(Of tsoSOLine)
                     Do While reader.Read()
                         Dim line As New tsoSOLine()
@@ -75,6 +75,7 @@ Partial Public Class Form1
             ' Every exception is logged as Fatal and swallowed, so the caller sees only the
             ' returned value.
             Logger.Log(Logger.LogLevel.Fatal, "There was an issue!", ex)
+            result = Nothing
         End Try
         Return result
     End Function

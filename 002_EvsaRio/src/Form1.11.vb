@@ -126,8 +126,9 @@ Partial Public Class Form1
             End Using
         Catch ex As Exception
             ' The error is logged at Fatal level but not rethrown. If it happens during the read,
-            ' lines added before the failure are still returned.
+            ' the lines added before the failure are dropped and Nothing is returned.
             Engine.Logger.Log(Logger.LogLevel.Fatal, "Error loading sales order lines during sales returns", ex)
+            result = Nothing
         End Try
         Return result
     End Function

@@ -156,8 +156,7 @@ Partial Public Class Form1
 
                             ' SOLineDist is not created here, unlike Item, ItemUOM and UOM below.
                             ' A new tsoSOLine must already hold one. Otherwise the first
-                            ' assignment throws, and the catch returns only the lines read before
-                            ' this one.
+                            ' assignment throws, and the catch returns Nothing.
                             With .SOLineDist
 
                                 .SOLineDistKey = NothingToZeroGuid(GetGuid(DRCustomer("cSoLineDistKey")))
@@ -341,16 +340,15 @@ Partial Public Class Form1
 
 
         Catch ex As Exception
-            ' Any exception is logged and e-mailed here, not rethrown. If it happens before the
-            ' reader opens, Nothing is returned. If it happens partway through the rows, the lines
-            ' already added are returned and the rest of the order is silently missing.
+            ' Any exception is logged and e-mailed here, not rethrown. Whether it happens before the
+            ' reader opens or partway through the rows, Nothing is returned, never a partial list.
             Log(LogLevel.Error, "There was an exception during the call to the TalteTro_PrintShipper stored procedure: {0}", ex)
             EmailException()
+            soLines = Nothing
 
         End Try
 
-        ' The value is Nothing, an empty list or a full or partial list, depending on where the
-        ' method stopped, as described above.
+        ' The value is Nothing on failure, otherwise an empty or full list, as described above.
         Return soLines
 
     End Function

@@ -24,7 +24,7 @@ Partial Public Class Form1
             ' configured schema name.
             CreateSchema(cn)
 
-            Dim sqlSee As String = "SELECT COUNT(tbDetails) FROM [" + My.Settings.GalaxytrackSchemaName + "." + tblDetails + "]"
+            Dim sqlSee As String = "SELECT COUNT(tbDetails) FROM [" + My.Settings.GalaxytrackSchemaName + "].[" + tblDetails + "]"
             Dim res As Integer
             res = CreateCommand(sqlSee, cn).ExecuteScalar()
             ok = res = VALUE_ADABAS

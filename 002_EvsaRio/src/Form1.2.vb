@@ -119,7 +119,7 @@ Partial Public Class Form1
                 order = New SalesOrderRecord
                 order.SO = New SalesOrders
                 order.SO = GetSOBySONumber(sqlConn, soNumber)
-                result = (order IsNot Nothing)
+                result = (order.SO IsNot Nothing)
                 If (result) Then
                     order.Customer = New Customers
                     order.Customer = GetCustomerByCustKey(sqlConn, order.SO.CustKey)

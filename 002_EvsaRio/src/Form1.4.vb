@@ -28,9 +28,8 @@ Partial Public Class Form1
                     ' Only the first row is mapped. Any further rows the procedure returns are
                     ' ignored.
                     If (SqlReadNextRow(dr) = True) Then
-                        ' obj is set before any column is read. If a read below throws, the caller
-                        ' gets this partly filled object rather than Nothing, so a non-Nothing
-                        ' result does not mean every field was loaded.
+                        ' obj is set before any column is read. If a read below throws, the catch
+                        ' sets it back to Nothing, so the caller never gets a partly filled object.
                         obj = New tsoSalesOrder
                         With obj
                             ' SqlDataReader.GetInt32 takes a column ordinal, so the Fld members
@@ -130,11 +129,12 @@ Partial Public Class Form1
             End Using
         Catch ex As Exception
             ' Any failure, including a NULL or type mismatch in a single column, ends up here, so
-            ' the log entry is the only trace of why the order came back empty or incomplete.
+            ' the log entry is the only trace of why the order came back empty.
             Log(Logger.LogLevel.Error, "MapSalesOrder Error: {0}", ex)
             ' The logger is closed and flushed right after the error is written, so later log
             ' calls depend on how Log behaves once closed.
             Log.CloseAndFlush()
+            obj = Nothing
         End Try
         ' Callers must check for Nothing before using the result.
         Return obj

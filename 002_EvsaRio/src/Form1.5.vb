@@ -34,9 +34,8 @@ Partial Public Class Form1
                         ' guards this single Read, so an unknown key gives Nothing rather than an
                         ' error.
                         SQLreader.Read()
-                        ' The object is assigned before any field is copied, so a failure partway
-                        ' through the block leaves a partly filled customer that is still
-                        ' returned.
+                        ' The object is assigned before any field is copied. A failure partway
+                        ' through the block sets it back to Nothing in the catch.
                         cust = New tarCustomer
                         With cust
                             ' Each column name must appear in the script's result set. A missing
@@ -106,7 +105,8 @@ Partial Public Class Form1
             ' from a missing customer.
             Log.Write(LogLevel.Error, "Error getting Customer {0}.", ex)
             AppTimedResults.Log()
-            ' Goes on to the Return below, handing back whatever was assigned to cust.
+            cust = Nothing
+            ' Goes on to the Return below, handing back Nothing.
             Exit Try
         End Try
 

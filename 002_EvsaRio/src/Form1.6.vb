@@ -31,10 +31,9 @@ Partial Public Class Form1
                 Using dr As SqlDataReader = cm.ExecuteReader
                     ' Only the first row is used; any further rows the query returns are ignored.
                     If dr.Read Then
-                        ' The record is created only after a row exists. Because it is assigned
-                        ' before the fields below are read, an exception while reading or
-                        ' converting any later column leaves a partly filled record, and that
-                        ' partial record is returned instead of Nothing.
+                        ' The record is created only after a row exists. It is assigned before
+                        ' the fields below are read, so an exception while reading or converting
+                        ' any later column is caught and the record is set back to Nothing.
                         data = TI.getFromDB
                         With data
                             ' Each column is read by the name held in St and converted by
@@ -125,9 +124,10 @@ Partial Public Class Form1
             End Using
         Catch ex As Exception
             ' Every exception is logged at error level and then swallowed, so the caller never
-            ' sees it. The returned value is Nothing if the failure came before a row was read, or
-            ' the partial record if it came during field reads.
+            ' sees it. The returned value is Nothing whether the failure came before a row was read
+            ' or during field reads.
             Log.Instance.Add("Exception in getItem", Logger.LogLevel.Errors, ex)
+            data = Nothing
         End Try
 
         Return data

@@ -46,9 +46,8 @@ Partial Public Class Form1
                         #Region "Reader Map"
 
                         ' The object is created before any field is mapped. If a conversion throws
-                        ' partway through, the catch below still returns this partly filled object
-                        ' rather than Nothing, so a non-Nothing result does not guarantee every
-                        ' field was set.
+                        ' partway through, the catch below sets it back to Nothing, so a partly
+                        ' filled object is never returned.
                         ret = New timItem()
                         With ret
 
@@ -150,12 +149,12 @@ Partial Public Class Form1
         Catch ex As Exception
             ' The exception is logged and swallowed rather than rethrown, so no error reaches the
             ' caller. Only the log shows that a failure happened.
-            NA.Logger.WriteError(NA.Logger.LogLevel.INFO, "Error in method '{0}'", ex)
+            NA.Logger.WriteError(NA.Logger.LogLevel.[Error], "Error in method '{0}'", NameOf(GatherTimItem), ex)
+            ret = Nothing
 
         End Try
 
-        ' This is either Nothing, a fully mapped item, or a partly mapped item if an exception was
-        ' thrown during mapping.
+        ' This is either Nothing (no row, or an exception was thrown) or a fully mapped item.
         Return ret
 
     End Function

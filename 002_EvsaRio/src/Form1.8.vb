@@ -48,7 +48,8 @@ Partial Public Class Form1
             ' Any failure, including a closed connection or a bad column name, is only logged. The
             ' caller gets Nothing, the same as for a missing row.
             RenleTro.Logger.LogMessage(RenleTro.Logger.LogLevel.[Error], "exception: {0}", exp)
-            Debugger.Break()
+            itemUnitOfMeas = Nothing
+            If Debugger.IsAttached Then Debugger.Break()
         End Try
 
         Return itemUnitOfMeas

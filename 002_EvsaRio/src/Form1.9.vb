@@ -31,8 +31,8 @@ Partial Public Class Form1
 
                 'inputs 
                 cmd.Parameters.AddWithValue("@SOKey", SOKey)
-                ' If an exception is thrown partway through reading, the lines already added are
-                ' still returned.
+                ' If an exception is thrown partway through reading, the catch sets the list back
+                ' to Nothing, so the lines already added are not returned.
                 Using rdr As SqlDataReader = cmd.ExecuteReader()
                     'outputs 
 
@@ -86,6 +86,7 @@ Partial Public Class Form1
         Catch e As Exception
             ' The exception is logged and not rethrown.
             LogMessage(LogLevel.Error, "Exception checking for pick history: {0}", e)
+            colLines = Nothing
         End Try
 
         Return colLines

@@ -23,7 +23,7 @@ Partial Public Class Form1
 		' IntPtr.Size is 8 only in a 64-bit process.
 		ExARCH = [Enum].GetName(GetType(ExecutionArch),
 								If(IntPtr.Size = 8, ExecutionArch.x64, ExecutionArch.x86))
-		Log(Logger.LogLevel.VERBOSE, "EXEC ARCH: {0}, OS ARCH: {1}", (ExARCH), (ExARCH))
+		Log(Logger.LogLevel.VERBOSE, "EXEC ARCH: {0}, OS ARCH: {1}", (ExARCH), [Enum].GetName(GetType(ExecutionArch), If(Environment.Is64BitOperatingSystem, ExecutionArch.x64, ExecutionArch.x86)))
 		ManageScannerEventAggregator()
 		lblScanStatus.Text = ""
 		LogMessage(GetLogLevelText(Logger.LogLevel.VERBOSE))

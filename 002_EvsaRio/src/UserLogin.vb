@@ -42,7 +42,7 @@ Public Class UserLogin
     Private Sub PinPad1_PinEntered(sender As Object, e As PinPad.PinEnteredEventArgs) Handles PinPad1.PinEntered
         PinPad1.ClearPin()
         If SelectedUser Is Nothing Then Exit Sub
-        Dim pinHash = RenleTro.Utility.Security.EncryptStringHMACSHA256AsBase64(e.Pin, "YOUR-PIN-HASH-KEY")
+        Dim pinHash = RenleTro.Utility.Security.EncryptStringHMACSHA256AsBase64(e.Pin, App.Configuration.PinHashKey)
         RaiseEvent UserLoginAttempted(Me, SelectedUser.UserPin = pinHash)
     End Sub
 

@@ -182,11 +182,11 @@ Partial Public Class frmMain
         If Me.InvokeRequired Then
             Me.BeginInvoke(New RenleTro.Zebra.BarcodeEngine.BarcodeEngine.ScannerConnectionChangeDelegate(AddressOf _barEngine_ScannerConnected), sender, isConnected)
         Else
-            ' Any disconnect clears _currentScanner, whichever scanner sent it.
+            ' A disconnect clears _currentScanner only when the current scanner sent it.
             If isConnected = True Then
                 _currentScanner = sender
                 UpdateBarcodeStatus()
-            Else
+            ElseIf sender Is _currentScanner Then
                 _currentScanner = Nothing
             End If
 

@@ -174,7 +174,7 @@ Partial Public Class frmMain
                             Me.ItemLastScanWasUPC = scanData
                             AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(13888) & itemResponse.ItemId & ProtectedStrings.GetString(13904))
                             'Reset the picked from location
-                            If ResetPickLocations Then
+                            If ResetPickLocations AndAlso shipmentItems IsNot Nothing Then
                                 For Each shipItem As GalaxyShipmentItem In shipmentItems
                                     If Not Me.ItemsAlreadyPicked.Contains(shipItem.ItemID) Then
                                         shipItem.PickedFromSlotLocation = ""
@@ -220,9 +220,10 @@ Partial Public Class frmMain
                                 ' The scan's units are spread over the lines in order, and lines
                                 ' with nothing left to pick are skipped. A line that can hold all
                                 ' the remaining units takes them, sends the add and ends the loop.
-                                ' Otherwise the line takes its whole open quantity and the rest
-                                ' carries on. Using 2, 3 and a factor of 4: the first line gains 2
-                                ' with 2 left over, then the second line gains 2 and is sent.
+                                ' Otherwise the line takes its whole open quantity, sends it on its
+                                ' own and the rest carries on. Using 2, 3 and a factor of 4: the first
+                                ' line gains 2 and is sent with 2 left over, then the second line
+                                ' gains 2 and is sent. A failed add ends the spread.
                                 For Each shipItem As GalaxyShipmentItem In shipmentItems
                                     If shipItem.QtyToPick > 0 Then
                                         'See if we need to prompt for a SlotLocation
@@ -315,6 +316,10 @@ Partial Public Class frmMain
                                                             ' quantity as it stood before this scan.
                                                             conversionFactor -= shipItem.QtyToPick
                                                             shipItem.QtyPicked += shipItem.QtyToPick
+                                                            If Not AddSpreadPickToCart(shipItem, prevSlotLocation, prevQtyPicked, userName) Then
+                                                                conversionFactor = 0
+                                                                Exit For
+                                                            End If
                                                         End If
                                                     End If
                                                 End Using
@@ -398,8 +403,13 @@ Partial Public Class frmMain
                                             Else
                                                 ' The subtraction comes before QtyPicked grows, for
                                                 ' the same reason as in the prompted path.
+                                                Dim prevQtyPicked As Integer = shipItem.QtyPicked
                                                 conversionFactor -= shipItem.QtyToPick
                                                 shipItem.QtyPicked += shipItem.QtyToPick
+                                                If Not AddSpreadPickToCart(shipItem, shipItem.PickedFromSlotLocation, prevQtyPicked, userName) Then
+                                                    conversionFactor = 0
+                                                    Exit For
+                                                End If
                                             End If
                                         End If
                                     End If
@@ -467,5 +477,23 @@ Partial Public Class frmMain
             AppLogger.LogMsg(LogLevel.LogMajor, ProtectedStrings.GetString(17582), ProtectedStrings.GetString(12178), ProtectedStrings.GetString(4402), ex.ToString, Me.m_CurrentState.ToString)
         End Try
     End Sub
+
+    ''' <summary>
+    ''' Sends the units that a scan spread onto one line, its picked quantity above prevQtyPicked,
+    ''' to the carts at the core. A failed add puts the line's slot and quantity back and tells the
+    ''' core's error.
+    ''' </summary>
+    Private Function AddSpreadPickToCart(shipItem As GalaxyShipmentItem, prevSlotLocation As String, prevQtyPicked As Integer, userName As String) As Boolean
+        Dim addResponse As CoreResponse = Nothing
+        If Me.uoCoreLink.AddItemsToCart(shipItem, Me.PickOrder_CartList, userName, shipItem.QtyPicked - prevQtyPicked, addResponse) Then
+            Me._items.Add(shipItem)
+            Return True
+        End If
+        shipItem.PickedFromSlotLocation = prevSlotLocation
+        shipItem.QtyPicked = prevQtyPicked
+        ShowCAutoYesMessageBox(ProtectedStrings.GetString(15956) & addResponse.ErrMsg, ProtectedStrings.GetString(13874), False)
+        AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(16082) & addResponse.ErrMsg)
+        Return False
+    End Function
 
 End Class

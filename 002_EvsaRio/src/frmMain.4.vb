@@ -397,8 +397,9 @@ Partial Public Class frmMain
                 End If
 
                 ' _RememberUserId decides where authentication leads: back to user login, or on to
-                ' barcode pairing.
-                If _RememberUserId Then
+                ' barcode pairing. An order being picked keeps its page when the link comes back.
+                If CurrentOrder IsNot Nothing Then
+                ElseIf _RememberUserId Then
                     Me.ChangeState(RunState.UserLogin)
                 Else
                     Me.ChangeState(RunState.BarcodePair)

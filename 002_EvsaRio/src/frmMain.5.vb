@@ -35,6 +35,11 @@ Partial Public Class frmMain
          Return
       End If
 
+      ' The row being picked, and its slot and quantity while its cart call is pending, so that a
+      ' failure below can put the row back.
+      Dim rowView As GalaxyShipmentItem = Nothing
+      Dim PreviousPickedNote As String = Nothing
+      Dim PreviousQtyPicked As String = Nothing
       Try
          '-->A manager has to approve every pick
          Using MgrOverride As New frmMgrOverride(userList, 2)
@@ -53,7 +58,7 @@ Partial Public Class frmMain
                Dim ViewRow As GalaxyShipmentItem = DoubleClickGridView.GetFocusedRow()
                ' The row is taken from the selected handle, and every change below is made on this
                ' object.
-               Dim rowView As GalaxyShipmentItem = DoubleClickGridView.GetRow(focusedRowHandle)
+               rowView = DoubleClickGridView.GetRow(focusedRowHandle)
 
                ' Rows already marked complete for picking are refused before any quantity is
                ' entered.
@@ -99,8 +104,8 @@ Partial Public Class frmMain
                      If InputScanForm.ShowDialog() = DialogResult.OK Then
                         ' These are saved so a rejected AddItemsToCart can put the row back
                         ' exactly as it was.
-                        Dim PreviousPickedNote As String = rowView.PickedFromSlotLocation
-                        Dim PreviousQtyPicked As String = rowView.QtyPicked
+                        PreviousPickedNote = rowView.PickedFromSlotLocation
+                        PreviousQtyPicked = rowView.QtyPicked
 
                         ' The row is changed before AddItemsToCart and passed to it. For example,
                         ' QtyPicked 4 plus 3 entered sends 7, and a failure puts both fields back.
@@ -109,6 +114,7 @@ Partial Public Class frmMain
 
                         Dim coreResp As CoreResponse = Nothing
                         If uoCoreLink.AddItemsToCart(rowView, PickOrder_CartList, UserName, QtyPicked, coreResp) Then
+                           PreviousQtyPicked = Nothing
                            '-->Add a line to the UserActivities Log
                            LogActivityDetail(New UserActivity(UserActivity.ActivityType.PickItem, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID, $"Picked Item: {rowView.ItemID}, and Quantity {QtyPicked}"))
                            ' The grid is refreshed and the row recorded only after the cart
@@ -153,6 +159,8 @@ Partial Public Class frmMain
                Else
                   '-->Pick from this same location again
                   ExistingQtyTotal = rowView.QtyPicked
+                  PreviousPickedNote = rowView.PickedFromSlotLocation
+                  PreviousQtyPicked = ExistingQtyTotal
                   ' Repeat picks from the same location skip the slot scan and staging, and add
                   ' onto the existing total. For example, 5 plus 2 gives 7, and a failure puts it
                   ' back to 5.
@@ -162,6 +170,7 @@ Partial Public Class frmMain
                   ' This uses the same cart call and the same spoken error handling as the
                   ' new-location path.
                   If uoCoreLink.AddItemsToCart(rowView, PickOrder_CartList, UserName, QtyPicked, coreResp) Then
+                     PreviousQtyPicked = Nothing
                      '-->Add a line to the UserActivities Log
                      LogActivityDetail(New UserActivity(UserActivity.ActivityType.PickItem, ThisUser.UserID, CurrentOrder.SalesOrder.Formatted_SalesOrderNo, CurrentOrder.SalesOrder.CustID, $"Picked Item: {rowView.ItemID}, and Quantity {QtyPicked}"))
                      gvwPickingOrder.RefreshData()
@@ -198,9 +207,15 @@ Partial Public Class frmMain
             End If
          End Using
       Catch ex As Exception
-         ' Any failure in the pick flow is only logged with the current state, and the operator
-         ' sees no message.
+         ' Any failure in the pick flow is logged with the current state and told; a row whose cart
+         ' call is still pending is put back.
          AppLogger.LogMsg(LogLevel.Error, "{0}:{1} - Exception: {2} State: {3}", "frmMain", "gvwPickingOrder_DoubleClick", ex.ToString(), m_CurrentState.ToString())
+         If PreviousQtyPicked IsNot Nothing Then
+            rowView.PickedFromSlotLocation = PreviousPickedNote
+            rowView.QtyPicked = PreviousQtyPicked
+            gvwPickingOrder.RefreshData()
+         End If
+         BigMessageBox.Show("The pick ran into an error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
 
    End Sub

@@ -27,7 +27,7 @@ Partial Public Class frmMain
         If tabSelectSO.Visible = False Then
             Exit Sub
         End If
-        lblSelectSOFilterStatus.Text = String.Format("Current Filter: Order Type = {0}Priority, Status = {1}", sspActive.ToString, sosActive.ToString)
+        lblSelectSOFilterStatus.Text = String.Format("Current Filter: Order Type = {0}, Status = {1}", sspActive.ToString, sosActive.ToString)
         Dim gRangeResponse As SalesOrderListResponse = Nothing
         salesOrders = New SortedList(Of String, GalaxySalesOrder)
         If uoCoreLink.GetOpenSalesOrdersToPick(sspActive, sosActive, gRangeResponse) = True Then
@@ -91,7 +91,7 @@ Partial Public Class frmMain
         CurrentOrder.SalesOrder.LockedReason = ShipmentStatus.NotSet
 
         Dim gCoreResponse As CoreResponse = Nothing
-        If uoCoreLink.PausePickOrder(CurrentOrder, gCoreResponse) = False AndAlso gCoreResponse.IsError = False Then
+        If uoCoreLink.PausePickOrder(CurrentOrder, gCoreResponse) = False OrElse gCoreResponse.IsError Then
             BigMessageBox.Show(gCoreResponse.ErrMsg, "ERROR PAUSING PICK", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, 0)
             AppLogger.LogMsgUncond(LogLevel.ErrorMsg, "ERROR PAUSING ORDER IN SQL." & gCoreResponse.ErrMsg)
         Else

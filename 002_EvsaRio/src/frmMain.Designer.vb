@@ -1243,9 +1243,9 @@ Partial Class frmMain
         StyleFormatCondition3.Appearance.Options.UseBackColor = True
         StyleFormatCondition3.ApplyToRow = True
         StyleFormatCondition3.Column = Me.GridColumn5
-        StyleFormatCondition3.Condition = DevExpress.XtraGrid.FormatConditionEnum.Equal
+        StyleFormatCondition3.Condition = DevExpress.XtraGrid.FormatConditionEnum.Expression
         StyleFormatCondition3.Expression = "[gcSalesTransactionLine_QuantityOrdered] = [gcSalesTransactionLine_QuantityPick" & _
-    "ed]"
+    "]"
         StyleFormatCondition3.Value1 = New Decimal(New Integer() {0, 0, 0, 0})
         Me.gvwPickingOrder.FormatConditions.AddRange(New DevExpress.XtraGrid.StyleFormatCondition() {StyleFormatCondition3})
         Me.gvwPickingOrder.GridControl = Me.GridControl2

@@ -24,7 +24,7 @@ Public Class frmMgrOverride
         ' Listeners hear every attempt, wrong PINs included, because this runs before the check.
         RaiseEvent PinEntered(sender, e)
 
-        Dim pinHash = Utility.Security.EncryptStringHMACSHA256AsBase64(e.Pin, "YOUR-PIN-HASH-KEY")
+        Dim pinHash = Utility.Security.EncryptStringHMACSHA256AsBase64(e.Pin, App.Configuration.PinHashKey)
         For Each curUser In _users
             ' The level must meet or exceed the required one; the first matching user approves.
             If curUser.UserPin = pinHash AndAlso curUser.AdminLevel >= _expectedAdminLevel Then

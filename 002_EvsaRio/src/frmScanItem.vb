@@ -139,8 +139,10 @@ Public Class frmScanItem
       End If
 
     Catch ex As Exception
-      ' Errors are only logged; no message is shown and the scanner state is left as it was.
+      ' The error is logged and told, so the operator knows to scan the slot again.
       AppLogger.LogMsg(LogLevel.ERR, "[{0}] {1} threw an exception: {2}", Me.Name, "ProcessBarcode()", ex.ToString)
+      DisableScanner()
+      ShowInfoMessageBox("The scanned slot location could not be checked. Please scan it again." & vbNewLine & ex.Message, "Slot Check Error")
     End Try
   End Sub
 

@@ -16,6 +16,7 @@ Namespace DevExpress.XtraGrid
 
     Public Enum FormatConditionEnum
         Equal
+        Expression
     End Enum
 
     ''' <summary>
