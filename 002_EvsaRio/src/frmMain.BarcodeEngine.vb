@@ -15,7 +15,7 @@ Imports RenleTro.Zebra.BarcodeEngine
 Partial Public Class frmMain
     Inherits DevExpress.XtraEditors.XtraForm
 
-    Private _tempCustPONumber As String
+    Private _continueCode As String
 
     Private _barEngine As BarcodeEngine
     Private _currentScanner As scanner
@@ -39,8 +39,8 @@ Partial Public Class frmMain
         Dim r As New Random
         ' Random.Next excludes the upper bound, so this gives five digits from "NY10000" to
         ' "NY99998".
-        _tempCustPONumber = "NY" & r.Next(10000, 99999)
-        bcContinue.Text = _tempCustPONumber
+        _continueCode = "NY" & r.Next(10000, 99999)
+        bcContinue.Text = _continueCode
 
         ' The same code goes to the core link and to the activation-key label, so both always show
         ' the same value.

@@ -38,7 +38,7 @@ Partial Public Class frmMain
       ' The row being picked, and its slot and quantity while its cart call is pending, so that a
       ' failure below can put the row back.
       Dim rowView As GalaxyShipmentItem = Nothing
-      Dim PreviousPickedNote As String = Nothing
+      Dim PreviousPickedSlot As String = Nothing
       Dim PreviousQtyPicked As String = Nothing
       Try
          '-->A manager has to approve every pick
@@ -104,7 +104,7 @@ Partial Public Class frmMain
                      If InputScanForm.ShowDialog() = DialogResult.OK Then
                         ' These are saved so a rejected AddItemsToCart can put the row back
                         ' exactly as it was.
-                        PreviousPickedNote = rowView.PickedFromSlotLocation
+                        PreviousPickedSlot = rowView.PickedFromSlotLocation
                         PreviousQtyPicked = rowView.QtyPicked
 
                         ' The row is changed before AddItemsToCart and passed to it. For example,
@@ -124,7 +124,7 @@ Partial Public Class frmMain
                            ' added twice.
                            _items.Add(rowView)
                         Else
-                           rowView.PickedFromSlotLocation = PreviousPickedNote
+                           rowView.PickedFromSlotLocation = PreviousPickedSlot
                            rowView.QtyPicked = PreviousQtyPicked
 
                            ' An error code not listed below gets no speech and no log, but the row
@@ -159,7 +159,7 @@ Partial Public Class frmMain
                Else
                   '-->Pick from this same location again
                   ExistingQtyTotal = rowView.QtyPicked
-                  PreviousPickedNote = rowView.PickedFromSlotLocation
+                  PreviousPickedSlot = rowView.PickedFromSlotLocation
                   PreviousQtyPicked = ExistingQtyTotal
                   ' Repeat picks from the same location skip the slot scan and staging, and add
                   ' onto the existing total. For example, 5 plus 2 gives 7, and a failure puts it
@@ -211,7 +211,7 @@ Partial Public Class frmMain
          ' call is still pending is put back.
          AppLogger.LogMsg(LogLevel.Error, "{0}:{1} - Exception: {2} State: {3}", "frmMain", "gvwPickingOrder_DoubleClick", ex.ToString(), m_CurrentState.ToString())
          If PreviousQtyPicked IsNot Nothing Then
-            rowView.PickedFromSlotLocation = PreviousPickedNote
+            rowView.PickedFromSlotLocation = PreviousPickedSlot
             rowView.QtyPicked = PreviousQtyPicked
             gvwPickingOrder.RefreshData()
          End If

@@ -29,7 +29,7 @@ Partial Public Class frmMain
     Private _pickingPDFLoaded As Boolean
     Private _pickingPDFMessage As String
 
-    Private _manualNavigtion As Boolean
+    Private _manualNavigation As Boolean
 
     Private _selectedOrderSageShipPriority As SageShipPriority
     Private _selectedSalesOrderStatus As SalesOrderStatus
@@ -87,7 +87,7 @@ Partial Public Class frmMain
 
         If _pickingPDFLoaded Then
 
-            _manualNavigtion = True
+            _manualNavigation = True
             Me.XtraTabControl1.SelectedTabPage = Me.tabPDFViewer
             ' The back button is locked before the timer starts. Only the tick handler unlocks it,
             ' so the operator must stay on the PDF for one timer interval.

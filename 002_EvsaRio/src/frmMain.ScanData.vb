@@ -23,12 +23,12 @@ Partial Public Class frmMain
         If ProtectedStrings.IsBlocked(56) Then Exit Sub
         Try
             Select Case Me.m_CurrentState
-                ' Clearing ItemPromptList after the click means the same barcode scanned again
+                ' Clearing _continueCode after the click means the same barcode scanned again
                 ' does not click the button a second time.
                 Case RunState.BarcodePair
-                    If scanData = Me._tempCustPONumber Then
+                    If scanData = Me._continueCode Then
                         Me.SimpleButton1.PerformClick()
-                        Me._tempCustPONumber = Nothing
+                        Me._continueCode = Nothing
                     End If
                 Case RunState.ScanCartToStart
                     ' Only scans that match the cart pattern are handled in this state; any other
@@ -171,7 +171,7 @@ Partial Public Class frmMain
                             Dim shipmentItems As List(Of GalaxyShipmentItem) = GetCurrentItemList_ByItemId(itemResponse.ItemId)
                             ' The UPC is kept so the duplicate path further down can replay the
                             ' same scan.
-                            Me.ItemLastScanWasUPC = scanData
+                            Me.LastScannedUPC = scanData
                             AppLogger.LogMsg(LogLevel.LogDebug, ProtectedStrings.GetString(13888) & itemResponse.ItemId & ProtectedStrings.GetString(13904))
                             'Reset the picked from location
                             If ResetPickLocations AndAlso shipmentItems IsNot Nothing Then
@@ -336,7 +336,7 @@ Partial Public Class frmMain
                                             If shipItem.QtyToPick >= conversionFactor Then
                                                 ' This holds the earlier QtyPicked so a failed add
                                                 ' can be rolled back.
-                                                Dim TackedPicked As String = shipItem.QtyPicked
+                                                Dim prevQtyPicked As String = shipItem.QtyPicked
                                                 shipItem.QtyPicked += conversionFactor
                                                 For Each pickedItem As GalaxyShipmentItem In _items
                                                     If pickedItem.PickedFromSlotLocation = shipItem.PickedFromSlotLocation And pickedItem.ItemID = shipItem.ItemID Then
@@ -348,7 +348,7 @@ Partial Public Class frmMain
                                                             pickedItem.QtyPicked = shipItem.QtyPicked
                                                             Exit For
                                                         Else
-                                                            shipItem.QtyPicked = TackedPicked
+                                                            shipItem.QtyPicked = prevQtyPicked
                                                             If cartAddResponse.ErrCode = ErrorCode.UPCDUPLICATE Then
                                                                 Dim rescan As Boolean = False
                                                                 ShowCAutoYesMessageBox(String.Format(ProtectedStrings.GetString(16288), New Object() {itemId, ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510), conversionFactor, ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510), ProtectedStrings.GetString(1510)}), ProtectedStrings.GetString(14828), rescan)
@@ -362,7 +362,7 @@ Partial Public Class frmMain
                                                                 If rescan = False Then Exit For
                                                                 AppLogger.LogMsgUncond(LogLevel.LogMajor, ProtectedStrings.GetString(16792))
                                                                 shipItem.PickedFromSlotLocation = Nothing
-                                                                ProcessScanDataString(Me.ItemLastScanWasUPC)
+                                                                ProcessScanDataString(Me.LastScannedUPC)
                                                                 Exit For
                                                             ElseIf cartAddResponse.ErrCode = ErrorCode.UPCNOMATCH Then
                                                                 ShowCAutoYesMessageBox(ProtectedStrings.GetString(16874), ProtectedStrings.GetString(13874), False)

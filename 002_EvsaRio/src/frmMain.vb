@@ -147,7 +147,7 @@ Partial Public Class frmMain
     ''' string when a cart already on it is scanned.
     ''' </summary>
     Private PickOrder_CartList As String
-    Private ItemLastScanWasUPC As String
+    Private LastScannedUPC As String
     Private ResetPickLocations As Boolean
     Private ItemsAlreadyPicked As New List(Of String)
     ''' <summary>
