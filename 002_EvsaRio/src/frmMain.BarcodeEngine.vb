@@ -56,9 +56,8 @@ Partial Public Class frmMain
 
 
         _qbsOUSimple = New List(Of String)
-        Dim u As System.Reflection.Assembly = GetType(DevExpress.UserSkins.RentaNor).Assembly
         ' Taking the assembly from a type reference ensures it is loaded before it is registered.
-        DevExpress.Skins.SkinManager.Default.RegisterAssembly(u)
+        DevExpress.Skins.SkinManager.Default.RegisterAssembly(GetType(DevExpress.UserSkins.RentaNor).Assembly)
         AddHandler GridControl2.EmbeddedNavigator.ButtonClick, AddressOf btnNavigator_ButtonClick
 
     End Sub

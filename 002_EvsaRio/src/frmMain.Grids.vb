@@ -30,8 +30,7 @@ Partial Public Class frmMain
 
       ' An unauthorized operator gets only a log entry and no message on screen.
       If Not UserHasSecurity Then
-         Dim UnAuthMessage As String = String.Format("User is Not Authorized to perform this function, SalesOrderControl: gvwPendingSalesOrders_DoubleClick")
-         AppLogger.LogMsg(LogLevel.Error, UnAuthMessage)
+         AppLogger.LogMsg(LogLevel.Error, "User is Not Authorized to perform this function, SalesOrderControl: gvwPendingSalesOrders_DoubleClick")
          Return
       End If
 
@@ -55,7 +54,6 @@ Partial Public Class frmMain
                Dim QtyPicked As Integer = 0
 
                '-->Find the row we are actually working with
-               Dim ViewRow As GalaxyShipmentItem = DoubleClickGridView.GetFocusedRow()
                ' The row is taken from the selected handle, and every change below is made on this
                ' object.
                rowView = DoubleClickGridView.GetRow(focusedRowHandle)
@@ -230,13 +228,12 @@ Partial Public Class frmMain
       Dim UserHasSecurity As Boolean = dlFuncAuth.UserAuthorized(ThisUser.Groups, uoCoreLink.Functions, Filter)
 
       If Not UserHasSecurity Then
-         Dim UnAuthMessage As String = String.Format("User is Not Authorized to perform this function, SalesOrderControl: gvwOpenSalesOrders_DoubleClick")
-         AppLogger.LogMsg(LogLevel.Error, UnAuthMessage)
+         AppLogger.LogMsg(LogLevel.Error, "User is Not Authorized to perform this function, SalesOrderControl: gvwOpenSalesOrders_DoubleClick")
          Return
       End If
 
       ' GetFocusedRow gives Nothing when no data row is focused, which the next line handles.
-      Dim salesorder As GalaxySalesOrder = CType(CType(sender, GridView).GetFocusedRow, GalaxySalesOrder)
+      Dim salesorder As GalaxySalesOrder = CType(sender, GridView).GetFocusedRow
 
       If salesorder Is Nothing Then Return
 
@@ -251,7 +248,6 @@ Partial Public Class frmMain
       ' selected and empty pick lists.
       _items.Clear()
       CurrentOrder = Nothing
-      _items.Clear()
 
       If uoCoreLink.SelectSalesOrderForPicking(SelectedSalesOrderNo, response) Then
          ' Instruction state from the previous order is reset so a failed lookup below cannot show
@@ -273,7 +269,6 @@ Partial Public Class frmMain
          '-->Move Data over to the Picking Data table
          For Each dr As GalaxyShipmentItem In response.Order.Shipment.Items
             PickingData.Add(dr)
-            Dim Location As String = dr.BinLocation
             PicklistItems.Add(dr)
          Next
 
@@ -291,7 +286,7 @@ Partial Public Class frmMain
          lciComments.ContentVisible = True
          lciInstructions.ContentVisible = False
          '-->Load the PDF file with a Stream
-         If CurrentOrder.SalesOrder.ShipPriority = 2 Or CurrentOrder.SalesOrder.ShipPriority = 1 Then
+         If CurrentOrder.SalesOrder.ShipPriority = SageShipPriority.SecondPriority Or CurrentOrder.SalesOrder.ShipPriority = SageShipPriority.Immediate Then
 
             lciInstructions.ContentVisible = True
             ' The red icon stays unless one of the PDFs below actually loads.

@@ -432,13 +432,10 @@ Partial Public Class frmMain
         If _barEngine IsNot Nothing Then
             gFound = _barEngine.NumberOfConnectedScanners > 0
         End If
-        Dim gCaption As String = String.Format("BARCODE SCANNER STATUS ({0})", If(gFound = True,
+        bsiBarcodeStatus.Caption = String.Format("BARCODE SCANNER STATUS ({0})", If(gFound = True,
                                                                                "CONNECTED",
                                                                                "NOT CONNECTED"))
-        bsiBarcodeStatus.Caption = gCaption
-        bsiBarcodeStatus.ItemAppearance.Normal.ForeColor = If(gFound = True,
-                                                                       Color.White,
-                                                                       Color.White)
+        bsiBarcodeStatus.ItemAppearance.Normal.ForeColor = Color.White
 
         bsiBarcodeStatus.ItemAppearance.Normal.BackColor = If(gFound = True,
                                                                        Color.Green,

@@ -151,7 +151,7 @@ Partial Public Class frmMain
         Catch ex As Exception
             ' Any exception here makes the function return String.Empty, so callers must treat an
             ' empty result as a failed conversion.
-            AppLogger.LogMsg(LogLevel.ERROR, "{0} {1} Unexpected exception {2}", My.Settings.LogPrefix.ToString, "FixThisBarcode", ex.ToString())
+            AppLogger.LogMsg(LogLevel.ERROR, "{0} {1} Unexpected exception {2}", My.Settings.LogPrefix, "FixThisBarcode", ex.ToString())
         End Try
 
         'Any error conditions will return an empty string
@@ -192,7 +192,7 @@ Partial Public Class frmMain
             Return Not Resp.IsError
 
         Catch ex As Exception
-            AppLogger.LogMsg(LogLevel.ERROR, "{0} In {1} unexpected exception {2}; running state was {3}", My.Settings.LogPrefix.ToString, "ProcessOrder", ex.ToString(), m_CurrentState.ToString)
+            AppLogger.LogMsg(LogLevel.ERROR, "{0} In {1} unexpected exception {2}; running state was {3}", My.Settings.LogPrefix, "ProcessOrder", ex.ToString(), m_CurrentState.ToString)
         End Try
 
         Return False
@@ -266,7 +266,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-            AppLogger.LogMsg(LogLevel.ERROR, "{0} In {1} unexpected exception {2}; running state was {3}", My.Settings.LogPrefix.ToString, "_ProcessPick", ex.ToString(), m_CurrentState.ToString)
+            AppLogger.LogMsg(LogLevel.ERROR, "{0} In {1} unexpected exception {2}; running state was {3}", My.Settings.LogPrefix, "_ProcessPick", ex.ToString(), m_CurrentState.ToString)
         End Try
 
     End Function
@@ -306,7 +306,7 @@ Partial Public Class frmMain
             Return ListofRowsFound
 
         Catch ex As Exception
-            AppLogger.LogMsg(LogLevel.ERROR, "{0} In {1} unexpected exception {2}; running state was {3}", My.Settings.LogPrefix.ToString, "_ProcessPick", ex.ToString(), m_CurrentState.ToString)
+            AppLogger.LogMsg(LogLevel.ERROR, "{0} In {1} unexpected exception {2}; running state was {3}", My.Settings.LogPrefix, "_ProcessPick", ex.ToString(), m_CurrentState.ToString)
         End Try
 
     End Function
@@ -345,7 +345,7 @@ Partial Public Class frmMain
             Return ListofRowsFound
 
         Catch ex As Exception
-            AppLogger.LogMsg(LogLevel.ERROR, "{0} In {1} unexpected exception {2}; running state was {3}", My.Settings.LogPrefix.ToString, "_ProcessPick", ex.ToString(), m_CurrentState.ToString)
+            AppLogger.LogMsg(LogLevel.ERROR, "{0} In {1} unexpected exception {2}; running state was {3}", My.Settings.LogPrefix, "_ProcessPick", ex.ToString(), m_CurrentState.ToString)
         End Try
 
     End Function

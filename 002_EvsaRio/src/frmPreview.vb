@@ -12,8 +12,7 @@ Public Class frmPreview
         For Each item In itemList
             ' The QtyToPick column shows the total, still to pick plus already picked, as text.
             ' For example, 3 left and 2 picked shows 5.
-            Dim temp As New ViewableItem(item.ItemID, item.Description, CStr(item.QtyToPick + item.QtyPicked))
-            viewingList.Add(temp)
+            viewingList.Add(New ViewableItem(item.ItemID, item.Description, CStr(item.QtyToPick + item.QtyPicked)))
         Next
         GridControl1.DataSource = viewingList
         GridControl1.RefreshDataSource()
